@@ -1,0 +1,250 @@
+Imports System.Net
+Imports System.IO
+
+Namespace WindowsApplication1
+Public NotInheritable Class ListviewBatch
+    Inherits ListView
+    Dim Images As New System.Windows.Forms.ImageList
+    ''' <summary>
+    ''' Set as a side effect of GetfLink and read afterwards by Completed_Page4 when building the
+    ''' file name, so GetfLink must run first.
+    ''' </summary>
+    Dim Extension As String
+    Public Sub New()
+        ' Double buffering reduces flicker while items and icons change.
+        Me.SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
+        Me.SetStyle(ControlStyles.AllPaintingInWmPaint, True)
+        MyBase.View = System.Windows.Forms.View.Details
+        Dim URLLIST As ColumnHeader = Me.Columns.Add(My.Resources.ColHeaderStatusText, 627)
+        Me.FullRowSelect = True
+        Images.ColorDepth = ColorDepth.Depth32Bit
+        Images.ImageSize = New System.Drawing.Size(16, 16)
+        Images.Images.Add("BatchIdle", My.Resources._BatchIdle)
+        Images.Images.Add("BatchAdd", My.Resources._BatchAdd)
+        Me.SmallImageList = Images
+    End Sub
+    Sub NextCheck(ByVal frm As frmMain)
+        If Autobatch = False Then Exit Sub
+        ' With more than 14 downloads pending, no fetch starts. The batch continues only when
+        ' NextCheck is called again.
+        If Frm.DownloadList.Items.Count > 14 Then Exit Sub
+        If Me.Items.Count >= 1 Then
+            ' Marks the head item as the one being fetched. Completed_Page4 always works on item
+            ' 0.
+            Me.Items.Item(0).ImageKey = "BatchAdd"
+            SetStatus("Fetching page: " & Me.Items.Item(0).Text, Color.Green, False)
+            Dim WC As New WebClient()
+            AddHandler WC.DownloadStringCompleted, AddressOf Me.Completed_Page4
+            If My.Settings.EnableProxy = True Then
+                Dim WProxy As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
+                If My.Settings.ProxyRequiresLogin = True Then
+                    WProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, DecryptText(My.Settings.ProxyPassword, ""))
+                End If
+                WC.Proxy = WProxy
+            End If
+            ' ASCII decoding turns non-ASCII characters in the page into "?", and these can end up
+            ' in the name.
+            WC.Encoding = System.Text.Encoding.ASCII
+            WC.DownloadStringAsync(New Uri(Me.Items.Item(0).Text))
+        End If
+    End Sub
+    Private Sub Completed_Page4(ByVal sender As Object, ByVal e As DownloadStringCompletedEventArgs)
+        Dim ConVertEventName As String = ""
+        Dim Name As String = ""
+        Dim fLink2 As String = ""
+        Dim Result As String
+        Dim FLink As String = ""
+        If e.Error IsNot Nothing Then
+            SetStatus(My.Resources.FindDownloadError & e.Error.GetBaseException.Message, Color.Red, False)
+            Return
+        End If
+        SetStatus("Reading download page...", Color.Green, False)
+        Result = e.Result
+        SetStatus("Download Page Results: ", Color.Green, False)
+        Dim Exact As Boolean = True
+        ' Select Case True idiom: the first checked radio button in this order wins. If none is
+        ' checked, fLink2 stays empty and the item is skipped.
+        Select Case Exact
+            Case frmMain.rb240p.Checked
+                fLink2 = GetfLink(Result, 0)
+            Case frmMain.rb360p.Checked
+                fLink2 = GetfLink(Result, 1)
+            Case frmMain.rb720p.Checked
+                fLink2 = GetfLink(Result, 2)
+            Case frmMain.rbMP4.Checked
+                fLink2 = GetfLink(Result, 3)
+            Case frmMain.rb3GP.Checked
+                fLink2 = GetfLink(Result, 4)
+            Case frmMain.rbMP3.Checked
+                fLink2 = GetfLink(Result, 5)
+        End Select
+        ' Anything of 10 characters or fewer, including the empty string, counts as no link.
+        If fLink2.Length <= 10 Then
+            If Me.Items.Count > 0 Then SetStatus(My.Resources.CouldNotRetrieve & Me.Items.Item(0).Text & "]", Color.Red, False)
+            GoTo NextItem
+        End If
+        SetStatus(My.Resources.FoundDownloadLink, Color.Green, False)
+        FLink = GetName(Result)
+        ' Comparing with Nothing treats Nothing as "", so blank or whitespace-only names fail this
+        ' check.
+        If Trim(FLink) <> Nothing Then
+            SetStatus(My.Resources.FoundVideoNAME, Color.Green, False)
+            Name = GetName2(Result)
+            If Trim(Name) <> Nothing Then
+                SetStatus(My.Resources.FoundNAME2, Color.Green, False)
+                GoTo GoodEnough
+            Else
+                SetStatus(My.Resources.CouldNotFindName2, Color.Red, False)
+            End If
+        Else
+            SetStatus(My.Resources.CouldNotRetrieveVideoName, Color.Red, False)
+        End If
+        GoTo NextItem
+GoodEnough:
+        'LETS DOWNLOAD THIS FILE
+        Select Case My.Settings.FileName
+            Case 0
+                ConVertEventName = FLink
+            Case 1
+                ConVertEventName = Name
+            Case 2
+                ConVertEventName = Name & " - " & FLink
+        End Select
+        ' The folder text is concatenated directly, so it must already end with a path separator.
+        If File.Exists(frmMain.SaveFolderTextBox.Text & ConVertEventName & Extension) Then
+            SetStatus(My.Resources.VideoPreviouslyConverted & ConVertEventName & Extension & My.Resources.VideoPreviouslyConverted2, Color.Orange, False)
+        ElseIf frmMain.DownloadList.Items.ContainsKey(ConVertEventName & Extension) Then
+            SetStatus(My.Resources.FileIsDownload & ConVertEventName & Extension & My.Resources.VideoPreviouslyConverted2, Color.Orange, False)
+        Else
+            SetStatus("Adding download: " & ConVertEventName & Extension, Color.Green, False)
+            frmMain.DownloadList.AddDownload(fLink2, frmMain.SaveFolderTextBox.Text & ConVertEventName & Extension, ConVertEventName & Extension)
+        End If
+' The head item is removed whether it was added, skipped or failed.
+NextItem:
+        If Me.Items.Count > 0 Then
+            Me.Items.Item(0).Remove()
+        End If
+        If Me.Items.Count = 0 Then ' Batch done
+            Autobatch = False
+            frmMain.AutobatchButton.ToolTipText = My.Resources.BatchFileText
+            SetStatus(My.Resources.BatchDone2, Color.Green, False)
+        Else
+            ' NextCheck only starts another async fetch and returns, so the stack does not grow
+            ' with queue length.
+            NextCheck(frmMain)
+        End If
+    End Sub
+    Private Function GetName2(ByVal WebPage As String) As String
+        Try
+            ' Title text up to the next tag, cleaned for use as a file name. Any exception gives
+            ' an empty name.
+            Dim WHAT As String = "<TITLE>" 'we are starting with '
+            Dim UNTILL As String = "<" 'untill '
+            Dim START As Integer = 0
+            Dim RESULT As String = CleanFileName(StrBet(WebPage, WHAT, UNTILL, START))
+            If RESULT = String.Empty Then Return String.Empty ' gets the name2
+            Return ((RESULT))
+        Catch ex As Exception
+            Return String.Empty
+        End Try
+    End Function ' name2
+    Private Function GetName(ByVal Webpage As String) As String
+        Try
+            ' Text after this marker up to the next tag. An empty result means not found.
+            Dim WHAT As String = "GetDownloadLink~" 'we are starting with '
+            Dim UNTILL As String = "<" 'untill '
+            Dim START As Integer = 0
+            Dim RESULT As String = CleanFileName(StrBet(WebPage, WHAT, UNTILL, START))
+            If RESULT = String.Empty Then Return String.Empty
+            Return ((RESULT))
+        Catch ex As Exception
+            Return String.Empty
+        End Try
+    End Function
+    Private Function GetfLink(ByVal Webpage As String, ByVal Who As Integer) As String
+        Dim Link(5) As String ' (6)
+        Dim Wording As Boolean
+        Dim Flink As String
+        Dim i As Integer
+        Dim Pos As String
+        Dim Href As String = ""
+        Dim SplitString() As String = Nothing ' Splits the string
+        Dim VideoId As String = GetVideoId(Webpage)
+        Dim Quality As Integer
+        Href = StrBet(Webpage, "<FORM TARGET=", "<PARAM NAME=", 0) 'transferring the main form to a variable to work with
+        Href = DecodeUrl(Href)
+        If Href <> Nothing Then SplitString = Split(Href, "<BR>") ' SPLIT ALL THE ROWS
+        Wording = False
+        ' Fewer than two rows is treated as no links.
+        If SplitString Is Nothing OrElse SplitString.Length <= 1 Then GoTo NoMoreLinks
+        ' Every row must begin with a number followed by "|". Otherwise Mid or the Integer
+        ' conversion throws, and nothing in this function catches it.
+        For i = 0 To UBound(SplitString)
+            Pos = InStr(SplitString(i), "|")
+            Quality = Mid(SplitString(i), 1, Pos - 1)
+            'The general link search
+            Select Case Quality
+                Case "240"
+                    Link(0) = My.Resources.ClickConvertCaption & VideoId
+                    Wording = True
+                Case "360"
+                    Link(1) = My.Resources.ClickConvertCaption & VideoId
+                    Wording = True
+                Case "720"
+                    Link(2) = My.Resources.ClickConvertCaption & VideoId
+                    Wording = True
+                Case "4"
+                    Link(3) = My.Resources.ClickConvertCaption & VideoId
+                    Wording = True
+                Case "3"
+                    Link(4) = My.Resources.ClickConvertCaption & VideoId
+                    Wording = True
+                Case "128" 'MUST BE LAST AUDIO ONLY ITEM
+                    Link(5) = My.Resources.ClickConvertCaption & VideoId
+                    Wording = True
+            End Select
+        Next
+NoMoreLinks: ' When nothing found above.
+        If Wording = False Then
+            Flink = Nothing
+        Else
+            ' Falls back from the chosen quality to lower indexes. For example, if 720p is chosen
+            ' (Who = 2) but only a 360 row exists, Link(1) is returned and Extension becomes the
+            ' 360p caption. An MP3 request with no 128 row falls back to 3GP, then MP4, and so on.
+            For i = Who To 0 Step -1
+                If Link(i) <> Nothing Then
+                    Flink = Link(i)
+                    Select Case i
+                        Case 0
+                            Extension = My.Resources.ClickConvertCaption240p
+                        Case 1
+                            Extension = My.Resources.ClickConvertCaption360p
+                        Case 2
+                            Extension = My.Resources.ClickConvertCaption720p
+                        Case 3
+                            Extension = My.Resources.ClickConvertCaptionMP4
+                        Case 4
+                            Extension = My.Resources.ClickConvertCaption3GP
+                        Case 5
+                            Extension = My.Resources.ClickConvertCaption128mp3
+                    End Select
+                    Return Flink
+                End If
+            Next
+        End If
+        Return String.Empty
+    End Function
+    Private Sub ListView2_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        ' The context menu opens only for non-left clicks over an item.
+        If e.Button = Windows.Forms.MouseButtons.Left Then Exit Sub
+        Dim P1 As Point = PointToClient(Control.MousePosition)
+        If IsNothing(P1) = False Then
+            Dim MM As ListViewItem = GetItemAt(P1.X, P1.Y)
+            If IsNothing(MM) = False Then
+                Dim menu As ContextMenuStrip = frmMain.BatchContextMenu
+                menu.Show(Me, New Point(e.X, e.Y))
+            End If
+        End If
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,237 @@
+Imports System.IO
+Imports System.Net
+
+Namespace WindowsApplication1
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Private TVShowList As WebClient
+
+    Private Sub GetShowDataCompleted(ByVal sender As Object, ByVal e As DownloadStringCompletedEventArgs)
+        ' Detach first so this handler runs once per request; the next fetch must attach it again.
+        RemoveHandler TVShowList.DownloadStringCompleted, AddressOf GetShowDataCompleted
+
+        Me.Text = ""
+
+        ' Reading e.Result after a failed download throws, so leave before touching it.
+        If e.Error IsNot Nothing Then
+            WriteStatus("" & e.Error.GetBaseException().Message, Color.Red, False)
+
+            If My.Settings.EnableProxy Then
+                MessageBox.Show(e.Error.GetBaseException().Message & "", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+
+            MessageBox.Show(e.Error.GetBaseException().Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        Dim FoundMatch As Boolean
+        Dim NameCount As Integer
+        Dim PageSource As String = e.Result
+
+        NameCount = 0
+        FoundMatch = False
+
+        WriteStatus("", Color.Black, False)
+
+        If PageSource.Contains("") Then
+            WriteStatus("", Color.Orange, False)
+
+            If MessageBox.Show("", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                ' Let the form repaint the title and status before the WinInet fetch, which blocks
+                ' the UI thread until the page returns.
+                Application.DoEvents()
+                Me.Text = ""
+
+                WriteStatus("" & txtLink.Text, Color.Black, False)
+
+                Dim WinInet As New modWinInet()
+                PageSource = WinInet.GetHttpFile(txtLink.Text)
+
+                Me.Text = ""
+
+                ' A page under 1000 characters is treated as a failed fetch.
+                If PageSource.Length < 1000 Or PageSource.Contains("") Then
+                    MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    WriteStatus("", Color.Red, False)
+                    Me.Text = ""
+                    Exit Sub
+                End If
+            Else
+                WriteStatus("", Color.Black, False)
+                Exit Sub
+            End If
+        End If
+
+        WriteStatus("", Color.Black, False)
+
+        ' The details are parsed before the formats, and either one failing leaves the download
+        ' button disabled.
+        If Not ParseVideoPage(PageSource, Me) Then
+            Exit Sub
+        End If
+
+        If Not ParseVideoFormats(PageSource) Then
+            Exit Sub
+        End If
+
+        ilTitle.SetInfo("", VideoInfo.Title)
+        ilAuthor.SetInfo("", VideoInfo.Author)
+        ilPublished.SetInfo("", VideoInfo.Published)
+        ilViews.SetInfo("", VideoInfo.Views)
+        ilRating.SetInfo("", VideoInfo.Rating)
+        ilDescription.SetInfo("", VideoInfo.Description)
+
+        ' Paint the details before the related list is built.
+        Application.DoEvents()
+
+        If Not chkNoRelated.Checked Then
+            ctrlRelated.GrabRelated(PageSource)
+        End If
+
+        btnDownload.Enabled = True
+    End Sub
+
+    Private Sub btnWatch_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim NameCount As Integer
+        Dim FileExt As String
+        Dim FileName As String = ""
+        Dim FileLink As String = ""
+
+        FileExt = ""
+        NameCount = 0
+
+        If txtSaveFolder.Text = Nothing Then
+            If Not ChooseSaveFolder() Then
+                Exit Sub
+            End If
+        End If
+
+        Dim FolderReady As Boolean = CheckFolder(txtSaveFolder.Text)
+
+        ' Each format button's Tag holds its link. The first checked button wins, and with none
+        ' checked FileLink stays empty.
+        Select Case True
+            Case rbFormat1.Checked
+                FileLink = CStr(rbFormat1.Tag)
+                FileExt = ""
+            Case rbFormat2.Checked
+                FileLink = CStr(rbFormat2.Tag)
+                FileExt = ""
+            Case rbFormat3.Checked
+                FileLink = CStr(rbFormat3.Tag)
+                FileExt = ""
+            Case rbFormat4.Checked
+                FileLink = CStr(rbFormat4.Tag)
+                FileExt = ""
+            Case rbFormat5.Checked
+                FileLink = CStr(rbFormat5.Tag)
+                FileExt = ""
+            Case rbFormat6.Checked
+                FileLink = CStr(rbFormat6.Tag)
+                FileExt = ""
+        End Select
+
+        ' Any setting other than 0, 1 or 2 leaves FileName empty.
+        Select Case My.Settings.FileName
+            Case 0
+                FileName = VideoInfo.Title
+            Case 1
+                FileName = VideoInfo.VideoID
+            Case 2
+                FileName = VideoInfo.VideoID & "" & VideoInfo.Title
+        End Select
+
+        FileName = ToFileName(FileName)
+
+        ' Queue entries are keyed by file name plus extension, so the same file cannot be queued
+        ' twice.
+        If lvDownloads.Items.ContainsKey(FileName & FileExt) Then
+            MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
+        ' Folder and name are joined with no separator, so the folder text must end with one.
+        If File.Exists(txtSaveFolder.Text & FileName & FileExt) Then
+            frmOverwrite.ShowDialog()
+
+            ' 0 cancels, 1 deletes the old file, and 2 queues it without deleting.
+            Select Case OverwriteChoice
+                Case 0
+                    Exit Sub
+                Case 1
+                    ' Check again because the file may have gone while the dialog was open.
+                    If File.Exists(txtSaveFolder.Text & FileName & FileExt) Then
+                        File.Delete(txtSaveFolder.Text & FileName & FileExt)
+                    End If
+                Case 2
+            End Select
+        End If
+
+        WriteStatus("" & FileName & FileExt, Color.Black, False)
+
+        lvDownloads.AddDownload(FileLink, txtSaveFolder.Text & FileName & FileExt, FileName & FileExt)
+    End Sub
+
+    ''' <summary>
+    ''' Null or empty input is returned unchanged. Each invalid character becomes "_", so "a/b:c"
+    ''' gives "a_b_c".
+    ''' </summary>
+    Private Function ToFileName(ByVal Name As String) As String
+        If String.IsNullOrEmpty(Name) Then
+            Return Name
+        End If
+
+        For Each InvalidChar As Char In Path.GetInvalidFileNameChars()
+            Name = Name.Replace(InvalidChar, "_"c)
+        Next
+
+        Return Name
+    End Function
+
+    Private Sub frmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+        Dim FormPoint As Point
+
+        If Not My.Settings.NoExitBox Then
+            If lvDownloads.Items.Count <> 0 Then
+                Dim CloseMe As Integer = 0
+
+                ' Only the first matching item prompts, and one answer covers all downloads.
+                ' Answering No cancels the close and skips saving state.
+                For X As Integer = CloseMe To lvDownloads.Items.Count - 1
+                    Select Case lvDownloads.Items(X).ImageKey
+                        Case ""
+                            If MessageBox.Show("Active downloads are present, do you wish to exit?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                                e.Cancel = True
+                                Exit Sub
+                            Else
+                                e.Cancel = False
+                                Exit For
+                            End If
+                        Case ""
+                            If MessageBox.Show("The downloader is still active, do you wish to exit?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                                e.Cancel = True
+                                Exit Sub
+                            Else
+                                e.Cancel = False
+                                Exit For
+                            End If
+                    End Select
+                Next
+            End If
+        End If
+
+        ' The outer width and height are stored as the saved form size.
+        FormPoint = New Point(Me.Width, Me.Height)
+        My.Settings.FormSize = CType(FormPoint, Size)
+
+        If My.Settings.SaveHistoryBin Then
+            SaveHistoryBin(Me)
+        ElseIf File.Exists(ProgrammerName & ".txt") Then
+            File.Delete(ProgrammerName & ".txt")
+        End If
+    End Sub
+
+End Class
+End Namespace

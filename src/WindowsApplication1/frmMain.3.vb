@@ -1,0 +1,204 @@
+Imports System.IO
+Imports System.Net
+
+Namespace WindowsApplication1
+Partial Public NotInheritable Class frmMain
+    Inherits Form
+
+    Private imgListTubeArt As ImageList
+
+#Region "Private Functions"
+
+    Private Sub frmMain_Load(sender As Object, e As System.EventArgs)
+        With Me
+            .lblTitle.Text = GetString(12084) & Application.ProductVersion & GetString(1580)
+            .lblTubeLabel.Text = GetString(1561) & Application.ProductVersion & GetString(12127)
+            Common.WriteLog(GetString(12142) & Application.ProductVersion & GetString(1580), Now, False)
+            Common.UpdateRealTime = My.Settings.UpdateRealTime
+
+            .imgListTubeArt.ColorDepth = _
+                System.Windows.Forms.ColorDepth.Depth32Bit
+            Dim _ImageSize As Size
+            _ImageSize.Height = 16
+            _ImageSize.Width = 16
+            .imgListTubeArt.ImageSize = _ImageSize
+
+            .imgListTubeArt.Images.Add(GetString(263), My.Resources._Start)
+            .imgListTubeArt.Images.Add(GetString(362), My.Resources._Stop)
+            .imgListTubeArt.Images.Add(GetString(410), My.Resources._Finished)
+            .imgListTubeArt.Images.Add(GetString(299), My.Resources._Error)
+            .listDownloadTubeArt.SmallImageList = .imgListTubeArt
+
+            .imgListIconsTabs.ColorDepth = _
+                System.Windows.Forms.ColorDepth.Depth32Bit
+            Dim _IconSize As Size
+            _IconSize.Height = 16
+            _IconSize.Width = 16
+            .imgListIconsTabs.ImageSize = _IconSize
+
+            .imgListIconsTabs.Images.Add(GetString(12205), My.Resources.TabYouTube)
+            .imgListIconsTabs.Images.Add(GetString(12226), My.Resources.TabPreview)
+            .imgListIconsTabs.Images.Add(GetString(12247), My.Resources.TabSearch)
+            .imgListIconsTabs.Images.Add(GetString(12266), My.Resources.TabHistory)
+            .imgListIconsTabs.Images.Add(GetString(12287), My.Resources.TabBatch)
+            .imgListIconsTabs.Images.Add(GetString(12304), My.Resources.TabLog)
+
+            ' These keys must match those added to imgListIconsTabs above, and the page order 0 to
+            ' 5 must match the tab layout.
+            .TabControl1.TabPages(0).ImageKey = GetString(12205)
+            .TabControl1.TabPages(1).ImageKey = GetString(12226)
+            .TabControl1.TabPages(2).ImageKey = GetString(12247)
+            .TabControl1.TabPages(3).ImageKey = GetString(12266)
+            .TabControl1.TabPages(4).ImageKey = GetString(12287)
+            .TabControl1.TabPages(5).ImageKey = GetString(12304)
+
+            Common.ThumbnailList.ColorDepth = Windows.Forms.ColorDepth.Depth32Bit
+            ' Every thumbnail added to this list is scaled to 120x90.
+            Common.ThumbnailList.ImageSize = New Size(120, 90)
+            .dlTubeArt.SmallImageList = Common.ThumbnailList
+
+            Dim HistoryLoaded As Boolean = Common.LoadHistory()
+            Common.SubscribeAsPresenter(Me)
+
+            Common.ShowPreview(.ActivePresetVideo)
+
+            ' Runs before FormSize and SavePath are read below, so those reads see the upgraded
+            ' settings.
+            If My.Settings.UpdateRequired = True Then
+                My.Settings.Upgrade()
+                My.Settings.UpdateRequired = False
+            End If
+
+            ' Any failure here is ignored and the form keeps its designer size.
+            Try
+                .Size = My.Settings.FormSize
+            Catch ex As Exception
+            End Try
+
+            ' Raises the per-host connection limit from the default of 2 so that parallel
+            ' downloads are not capped.
+            ServicePointManager.DefaultConnectionLimit = 25
+
+            ' Zero width hides the index columns while their values stay readable in each row.
+            .colBatchIndex.Width = 0
+            .colDownloadIndex.Width = 0
+            .colHistoryIndex.Width = 0
+            .colSearchIndex.Width = 0
+
+            .txtBatchSearch.SetCueText(GetString(4723), "")
+            .txtDownloadSearch.SetCueText(GetString(4691), "")
+            .txtLogSearch.SetCueText(GetString(4651), "")
+            .txtHistorySearch.SetCueText(GetString(4613), "")
+            .txtPreviewSearch.SetCueText(GetString(4581), "")
+            .txtSearch.SetCueText(GetString(9306), "")
+
+            Dim OutputPath As String = My.Settings.SavePath
+            ' The length check keeps Substring from getting index -1 on an empty path. An empty
+            ' path also fails Directory.Exists, so the save folder is left unset.
+            If Len(OutputPath) > 0 Then
+                ' Adds the GetString(12317) suffix only when it is missing, so it is never
+                ' doubled.
+                If OutputPath.Substring(OutputPath.Length - 1, 1) <> GetString(12317) Then
+                    OutputPath = OutputPath & GetString(12317)
+                End If
+            End If
+            If Directory.Exists(OutputPath) Then
+                If Common.ValidPath(OutputPath) = True Then
+
+                    .txtSaveTo.Text = OutputPath
+                    ' DriveInfo resolves the drive holding this folder, and its free space is
+                    ' shown.
+                    Dim DrivePath As DriveInfo = New DriveInfo(OutputPath)
+                    .lblSpace.Text = GetString(310) & Common.FormatBytes(DrivePath.TotalFreeSpace)
+
+                End If
+            End If
+        End With
+    End Sub
+
+#End Region
+
+#Region "Menus"
+    ''' <summary>
+    ''' Plays the current video in the preview player
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub mnuPreviewVideo_Click(sender As Object, e As System.EventArgs)
+        Common.WriteLog(GetString(12320) & Common.CurrentVideo.Title, Now, False)
+        ' Loading into level 0 replaces whatever movie is playing. CurrentVideo must be set before
+        ' this menu runs.
+        FlashPlayer.LoadMovie(0, GetString(12339) & Common.CurrentVideo.VideoID)
+        TabControl1.SelectedTab = TabPreview
+        btnStopPreview.Enabled = True
+    End Sub
+    ''' <summary>
+    ''' Stops the preview player
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub mnuStopPreview_Click(sender As Object, e As System.EventArgs)
+        Common.WriteLog(GetString(12390), Now, False)
+        btnStopPreview.Enabled = False
+        ' Stopping works by loading a different movie into level 0 over the preview.
+        FlashPlayer.LoadMovie(0, GetString(12423))
+    End Sub
+    ''' <summary>
+    ''' Handle's pasting a video URL
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub mnuPasteUrl_Click(sender As Object, e As System.EventArgs)
+        Dim ClipboardData As IDataObject = Clipboard.GetDataObject
+        Dim _String As String
+        With ClipboardData
+            If .GetDataPresent(DataFormats.Text) Then
+
+                ' Trimming drops whitespace picked up when copying, which would otherwise fail the
+                ' prefix test.
+                _String = Trim(CStr(.GetData(DataFormats.Text)))
+                ' Text of at least 42 characters keeps Substring(0, 31) in range. Shorter text,
+                ' non-text data and a wrong prefix all show the same warning.
+                If Len(_String) >= 42 Then
+                    If _String.Substring(0, 31) = GetString(2834) Then
+
+                        txtVideoUrl.Text = _String
+                    Else
+
+                        Dim _MsgBox As DialogResult
+                        _MsgBox = MessageBox.Show( _
+                            GetString(12426), _
+                            GetString(12521), _
+                            MessageBoxButtons.OK, _
+                            MessageBoxIcon.Exclamation)
+
+                    End If
+                Else
+                    Dim _MsgBox As DialogResult
+                    _MsgBox = MessageBox.Show( _
+                        GetString(12426), _
+                        GetString(12521), _
+                        MessageBoxButtons.OK, _
+                        MessageBoxIcon.Exclamation)
+
+                End If
+            Else
+
+                Dim _MsgBox As DialogResult
+                _MsgBox = MessageBox.Show( _
+                    GetString(12426), _
+                    GetString(12521), _
+                    MessageBoxButtons.OK, _
+                    MessageBoxIcon.Exclamation)
+
+            End If
+        End With
+    End Sub
+
+#End Region
+
+End Class
+End Namespace

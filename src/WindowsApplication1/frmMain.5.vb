@@ -1,0 +1,280 @@
+Imports System.IO
+
+Namespace WindowsApplication1
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Private dlgFolderBrowser As FolderBrowserDialog
+
+#Region " Menu Items "
+
+    Private Sub StartSearch()
+        Dim nResSearchSelected As Boolean
+        Dim nLastCheckedItem As Long
+        Dim strResults As String = Nothing
+
+        ' Trim turns an all-space entry into "", and VB treats "" as equal to Nothing, so a blank
+        ' phrase is stopped here.
+        Dim strSearchPhrase As String = Trim(tsSearchString.Text)
+
+        'check for some criteria
+        If strSearchPhrase = Nothing Then
+            'This is displayed as a message box
+            MessageBox.Show(My.Resources.resNoSearchStringMsg, My.Resources.resExclamation, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
+        ' Index 0 or -1 adds no filter. A Nothing string concatenates as "", so any mix of unset
+        ' filters still builds a valid suffix.
+        Select Case cbLength.SelectedIndex
+            Case 1
+                strResults = My.Resources.resResultsLengthShort
+            Case 2
+                strResults = My.Resources.resResultsLengthMedium
+            Case 3
+                strResults = My.Resources.resResultsLengthLong
+        End Select
+
+        Select Case cbDefinition.SelectedIndex
+            Case 1
+                strResults = strResults & My.Resources.resDefStandard
+            Case 2
+                strResults = strResults & My.Resources.resDefHigh
+            Case 3
+                strResults = strResults & My.Resources.resDefHD
+        End Select
+
+        Select Case cbSource.SelectedIndex
+            Case 1
+                strResults = strResults & My.Resources.resSourceHQ
+            Case 2
+                strResults = strResults & My.Resources.resSourceStd
+        End Select
+
+        Select Case cbOrder.SelectedIndex
+            Case 1
+                strResults = strResults & My.Resources.resRelevance
+            Case 2
+                strResults = strResults & My.Resources.resUpldDate
+            Case 3
+                strResults = strResults & My.Resources.resViewCount
+            Case 4
+                strResults = strResults & My.Resources.resRating
+        End Select
+
+        If chkRestr2English.Checked Then
+            strResults = strResults & My.Resources.resRestr2Engl
+        End If
+
+        If chkRestrSafe.Checked Then
+            strResults = strResults & My.Resources.resRestrSafe
+        End If
+
+        Me.Text = My.Resources.resSearching
+
+        PrintStatusText(My.Resources.resSearchingFor & strSearchPhrase, Color.Black, False)
+
+        ' The suffix is appended in a fixed order: length, definition, source, sort order, then
+        ' the two restrictions.
+        lvSearch.DoSearch(My.Resources.resSearchUrl & Replace(strSearchPhrase, My.Resources.resSearchSeparator, My.Resources.resSearchJoiner) & strResults)
+
+        nResSearchSelected = True
+
+        ' The untrimmed Text is compared, so phrases that differ only in surrounding spaces become
+        ' separate history entries.
+        For nLastCheckedItem = 0 To tsSearchString.Items.Count - 1
+            If tsSearchString.Text = tsSearchString.Items.Item(CInt(nLastCheckedItem)) Then
+                nResSearchSelected = False
+                Exit For
+            End If
+        Next nLastCheckedItem
+
+        ' A phrase is added to the history only when no existing item matched it.
+        If nResSearchSelected = True Then
+            tsSearchString.Items.Add(tsSearchString.Text)
+        End If
+
+        ' This must stay after the history check, which reads Text.
+        If My.Settings.ClearSearch = True Then tsSearchString.Text = Nothing
+
+    End Sub
+
+#End Region
+
+#Region " Form Proceedings "
+
+    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim pntLocation As Point
+
+        ' When minimized, the form is hidden. Form1_MouseDoubleClick shows and activates it again.
+        Select Case Me.WindowState = FormWindowState.Minimized
+            Case True
+                Me.Hide()
+            Case False
+                ' Each control is placed from the bottom of tabMain so it follows a resize. For
+                ' example, a tabMain height of 500 and a label height of 13 give y = 500 - 13 - 38
+                ' = 449.
+                pntLocation = New Point(3, tabMain.Height - lbSavePath.Height - 38)
+                lbSavePath.Location = pntLocation
+
+                pntLocation = New Point(76, tabMain.Height - tbSavePath.Height - 34)
+                tbSavePath.Location = pntLocation
+
+                pntLocation = New Point(496, tabMain.Height - btnBrowse.Height - 32)
+                btnBrowse.Location = pntLocation
+
+                pntLocation = New Point(578, tabMain.Height - btnProcess.Height - 32)
+                btnProcess.Location = pntLocation
+
+                pntLocation = New Point(3, tabMain.Height - pnlSupply.Height - 14)
+                pnlSupply.Location = pntLocation
+
+                pntLocation = New Point(3, tabMain.Height - gbSearch.Height - 63)
+                gbSearch.Location = pntLocation
+
+                pntLocation = New Point(474, tabMain.Height - btnToggleSupply.Height - 82)
+                btnToggleSupply.Location = pntLocation
+
+                pntLocation = New Point(3, tabMain.Height - lbLink.Height - 38)
+                lbLink.Location = pntLocation
+
+                pntLocation = New Point(97, tabMain.Height - tbLink.Height - 35)
+                tbLink.Location = pntLocation
+
+                pntLocation = New Point(569, tabMain.Height - btnLink.Height - 32)
+                btnLink.Location = pntLocation
+
+                ' This link is positioned from the form height, not from tabMain.
+                pntLocation = New Point(476, Me.Height - 51)
+                llinkGetDownloader.Location = pntLocation
+        End Select
+    End Sub
+
+    Private Sub Form1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Me.Show()
+        Me.WindowState = FormWindowState.Normal
+        Me.Activate()
+        Me.Focus()
+    End Sub
+
+    Private Sub lvResults_MouseDoubleClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+
+        ' Double clicks are ignored while a search is running.
+        If blnSearching = True Then Exit Sub
+
+        ' The item is found from the cursor position at the time of handling.
+        Dim pntLvClick As Point = lvResults.PointToClient(Cursor.Position)
+        If Not IsNothing(pntLvClick) Then
+            Dim lvItem As ListViewItem = lvResults.GetItemAt(pntLvClick.X, pntLvClick.Y)
+            If Not IsNothing(lvItem) Then
+                tbUrl.Text = CStr(lvItem.Tag)
+                tabMain.SelectedTab = tpDetails
+            End If
+        End If
+    End Sub
+
+    Private Sub lvSearch_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Dim pntLvClick As Point = lvSearch.PointToClient(Cursor.Position)
+        If Not IsNothing(pntLvClick) Then
+            Dim lvItem As ListViewItem = lvSearch.GetItemAt(pntLvClick.X, pntLvClick.Y)
+            If Not IsNothing(lvItem) Then
+                tbUrl.Text = CStr(lvItem.Tag)
+                tabMain.SelectedTab = tpDetails
+                axFlashPlayer.Focus()
+            End If
+        End If
+    End Sub
+
+    Private Sub lvFavorites_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Dim pntLvClick As Point = lvFavorites.PointToClient(Cursor.Position)
+        If Not IsNothing(pntLvClick) Then
+            Dim lvItem As ListViewItem = lvFavorites.GetItemAt(pntLvClick.X, pntLvClick.Y)
+            If Not IsNothing(lvItem) Then
+                tbUrl.Text = CStr(lvItem.Tag)
+                tabMain.SelectedTab = tpDetails
+                axFlashPlayer.Focus()
+            End If
+        End If
+    End Sub
+
+#End Region
+
+#Region " Directory Browser "
+
+    Private Sub btnBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim blnSuccess As Boolean = OpenDirBrowser()
+    End Sub
+
+    Private Function OpenDirBrowser() As Boolean
+
+        ' This refers to the form's shared dialog field, so the last description and selected
+        ' folder carry over between calls.
+        Dim fbdBrowseSavePath As FolderBrowserDialog = dlgFolderBrowser
+
+        fbdBrowseSavePath.Description = My.Resources.resSelectDVDsDir
+        fbdBrowseSavePath.ShowNewFolderButton = True
+
+
+        If fbdBrowseSavePath.ShowDialog() = Windows.Forms.DialogResult.OK Then
+
+            Dim pstrSelPath As String = fbdBrowseSavePath.SelectedPath
+
+            If DirExists(pstrSelPath) Then
+
+                ' The stored path always ends with a backslash. "C:\Videos" becomes "C:\Videos\",
+                ' while "C:\" is left as it is.
+                If pstrSelPath.Substring(Len(pstrSelPath) - 1, 1) <> "\" Then
+                    pstrSelPath = pstrSelPath & "\"
+                End If
+
+                tbSavePath.Text = pstrSelPath
+                ' The setting changes only for an existing folder. Cancel or a missing folder
+                ' leaves it untouched.
+                My.Settings.SavePath = pstrSelPath
+                Dim drvSavePath As DriveInfo = New DriveInfo(pstrSelPath)
+
+                ' AvailableFreeSpace is measured for the whole drive, not for the folder.
+                lbDirFreeSpc.Text = My.Resources.resDirFreeSpc & GetStringBySize(drvSavePath.AvailableFreeSpace)
+
+                Return True
+            Else
+                MessageBox.Show(My.Resources.resCantFindDir, My.Resources.resExclamation, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return False
+            End If
+
+        Else
+            fbdBrowseSavePath = Nothing
+
+        End If
+
+        Return False
+    End Function
+
+#End Region
+
+#Region " Start Dir Processes "
+
+    Private Sub btnProcess_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        ' The save folder is passed as the argument to the program named in resDirProcess.
+        Process.Start(My.Resources.resDirProcess, tbSavePath.Text)
+
+    End Sub
+
+    Private Sub btnProcessYT_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Dim strUrl As String = tbUrl.Text
+        ' "And" evaluates both sides. The video is opened only when a thumbnail is loaded and the
+        ' URL carries the expected prefix.
+        If Not (pbThumbnail.Image Is Nothing) And strUrl.StartsWith(My.Resources.resUrlPrefix) Then
+            Process.Start(tbUrl.Text)
+        End If
+
+    End Sub
+
+#End Region
+
+End Class
+End Namespace

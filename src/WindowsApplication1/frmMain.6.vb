@@ -1,0 +1,260 @@
+Imports System.IO
+
+Namespace WindowsApplication1
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Private openDialogFile As OpenFileDialog
+
+#Region "Download buton Handlers"
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+
+        'Look for a duplicate in the listview
+        Dim bDupFound As Boolean = False
+        If lstCompletedDownloads.Items.Count > 0 Then
+            For i As Integer = 0 To lstCompletedDownloads.Items.Count - 1
+
+                'Look at each item in the listview, no nested loop needed.
+                If lstCompletedDownloads.Items(i).Tag = txtYouTubeURL.Text Then
+                    'Dup found
+                    bDupFound = True
+                    Exit For 'No reason to look any further
+                End If
+
+            Next
+        End If
+
+        ' A URL already in the completed list gets no notification, history entry or saved line.
+        If Not bDupFound Then
+
+            'No dup found
+            ShowNotification(My.Resources.DL_COMPLETE_NODUP, My.Resources.NotificationImage, False)
+            ' The thumbnail is added to ThumbnailList before the item is inserted, because the
+            ' item uses the last image index, Count - 1.
+            AddHistoryEntry(_YouTubeVid.Title, CStr(Now), txtYouTubeURL.Text, picThumbnail.Image)
+
+            'Add the thumbnail to the image list
+            ThumbnailList.Images.Add(picThumbnail.Image)
+
+            'Set up the listview item
+            Dim Lvi As ListViewItem = lstCompletedDownloads.Items.Insert(0, "", ThumbnailList.Images.Count - 1)
+            'Set the label
+            Dim titleItem As ListViewItem.ListViewSubItem = Lvi.SubItems.Add(_YouTubeVid.Title)
+            'Set the date
+            Dim dateItem As ListViewItem.ListViewSubItem = Lvi.SubItems.Add(CStr(Now))
+            'Set the RetrieveUrl too
+            Lvi.Tag = txtYouTubeURL.Text
+            Lvi.UseItemStyleForSubItems = True
+
+            'Keep no more than fifty items in the list
+            If lstCompletedDownloads.Items.Count >= 51 Then
+                ' New items are inserted at index 0, so dropping the last item removes the oldest
+                ' one. Once a 51st item arrives the list goes back to 50.
+                lstCompletedDownloads.Items.RemoveAt(lstCompletedDownloads.Items.Count - 1)
+            End If
+
+            'Save the result in user settings
+            If My.Settings.SaveHistoryText = True Then
+
+                'Save the History
+                ' [date] [sep] [le Label] [sep] [url for retrieval]
+                Dim saveString() As String = {CStr(Now), Space(6), _YouTubeVid.Title, Space(6), txtYouTubeURL.Text}
+
+                ' For example, the line reads: date, six spaces, title, six spaces, URL.
+                writeHist(String.Concat(saveString))
+
+            End If
+
+        End If
+
+    End Sub
+
+    Private Sub lstDownloadLinks_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+
+        Dim sYouTubeID As String
+        sYouTubeID = txtYouTubeURL.Text
+
+        ' The placeholder is shown only when no thumbnail is loaded and the URL does not start
+        ' with formatPrefix.
+        If picThumbnail.Image Is Nothing And Not sYouTubeID.StartsWith(formatPrefix) Then
+            Me.ShowPreview(My.Resources.NoPreview)
+        End If
+
+    End Sub
+
+    Private Sub cmbClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        'resets everything to a default state.
+        resetToDefaults()
+    End Sub
+
+    Private Sub cmdRefreshLinkList_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Dim frmSet As New frmSettings
+        Dim OpenSettDialog As DialogResult = frmSet.ShowDialog
+
+    End Sub
+
+    Private Sub btnRefreshHist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Dim frmHist As New frmHistory
+        Dim openHistDialog As DialogResult = frmHist.ShowDialog()
+
+    End Sub
+
+#End Region
+
+#Region "Menu Item Click Handlers"
+    Private Sub HelpAboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+        Dim frmAb As New frmAbout
+        Dim OpenAboutDialog As DialogResult = frmAb.ShowDialog
+
+    End Sub
+
+    Private Sub HelpWebsiteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+        System.Diagnostics.Process.Start("http://ytd.example")
+
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+
+        System.Diagnostics.Process.Start("http://ytd.example")
+
+    End Sub
+
+    Private Sub ImportDownloadsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+        Dim linksAdded As Integer = 0
+
+        'Open the appropriate file.
+        openDialogFile.Title = My.Resources.OPEN_IMP_LAB
+        ' Clearing FileName means a cancelled dialog leaves it empty. Nothing and an empty string
+        ' compare equal here, so the import is skipped.
+        openDialogFile.FileName = Nothing
+
+        openDialogFile.Filter = My.Resources.IMPORT_FILTER
+
+        'Show the dialog box and load the file.
+        Dim openFileDialogResult As DialogResult = openDialogFile.ShowDialog()
+
+        If openDialogFile.FileName <> Nothing Then
+
+            'Read the lines from the file, add them by url to the listview
+            Using backupFileParser As Microsoft.VisualBasic.FileIO.TextFieldParser = Microsoft.VisualBasic.FileIO.FileSystem.OpenTextFieldParser(openDialogFile.FileName)
+
+                Do While Not backupFileParser.EndOfData
+                    ' Each line must be at least 42 characters and start with the 31-character
+                    ' formatPrefix. The length test runs first, so Substring never sees a short
+                    ' line. Links are keyed by their own text, so ContainsKey skips exact
+                    ' duplicates in the file and in the list.
+                    Dim singleLine As String = backupFileParser.ReadLine
+
+                    'Only add valid links that are not in the list yet
+                    If singleLine.Length >= 42 AndAlso singleLine.Substring(0, 31) = formatPrefix AndAlso Not lstDownloadLinks.Items.ContainsKey(singleLine) Then
+
+                        Dim lvi As ListViewItem = lstDownloadLinks.Items.Add(singleLine, singleLine, 0)
+
+                        linksAdded += 1
+
+                    End If
+
+                Loop
+
+            End Using
+
+        End If
+
+        ' Only notify and save when at least one new link was added.
+        If linksAdded > 0 Then
+
+            'Display notification
+            ShowNotification(String.Format(My.Resources.ImportDownloads, linksAdded), My.Resources.NotificationImage, False)
+
+            'Save the download list
+            SaveDownloadList(lstDownloadLinks)
+
+        End If
+
+    End Sub
+
+    Private Sub btnAddLink_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+        Dim sLink As String = Trim(txtAddLink.Text)
+
+        ' The same rule as the import applies. Input that fails it is left in the textbox and
+        ' nothing is shown.
+        If sLink.Length >= 42 AndAlso sLink.Substring(0, 31) = formatPrefix Then
+
+            ' Either way the textbox is cleared, but only a new link is added and saved.
+            If Not lstDownloadLinks.Items.ContainsKey(sLink) Then
+
+                txtAddLink.Text = String.Empty
+                Dim lvi As ListViewItem = lstDownloadLinks.Items.Add(sLink, sLink, 0)
+                SaveDownloadList(lstDownloadLinks)
+
+            Else
+
+                'Notify the user
+                txtAddLink.Text = String.Empty
+                Dim result As DialogResult = MessageBox.Show("This link is already in the download list.", "Error.", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+
+            End If
+
+        End If
+
+    End Sub
+
+    Private Sub DeleteCompletedToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+        lstDownloadLinks.BeginUpdate()
+
+        ' Walk backwards so removing an item does not shift the indexes still to be visited.
+        For i As Integer = lstDownloadLinks.Items.Count - 1 To 0 Step -1
+
+            If lstDownloadLinks.Items(i).Checked Then
+
+                'Delete the entry from the Grid
+                lstDownloadLinks.Items.RemoveAt(i)
+
+            End If
+
+        Next
+
+        lstDownloadLinks.EndUpdate()
+
+        ' An empty list deletes the saved file instead of writing an empty one.
+        If lstDownloadLinks.Items.Count > 0 Then
+
+            SaveDownloadList(lstDownloadLinks)
+
+        ElseIf File.Exists(Path.Combine(AppDataFolder, "DownloadList.txt")) Then
+
+            File.Delete(Path.Combine(AppDataFolder, "DownloadList.txt"))
+
+        End If
+
+    End Sub
+
+    Private Sub DeleteAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+        ' Nothing is cleared or deleted unless the user answers Yes.
+        If MessageBox.Show("Delete all links from the download list?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+
+            lstDownloadLinks.Items.Clear()
+
+            If File.Exists(Path.Combine(AppDataFolder, "DownloadList.txt")) Then
+
+                File.Delete(Path.Combine(AppDataFolder, "DownloadList.txt"))
+
+            End If
+
+        End If
+
+    End Sub
+
+#End Region
+
+End Class
+End Namespace
