@@ -94,16 +94,16 @@ Public NotInheritable Class DownloadStatusListView
             item.ImageKey = "Error"
             item.Tag = Nothing
             downloaders.Remove(downloader)
-            Dim driveInfoFreeSpace As IO.DriveInfo = New IO.DriveInfo(My.Forms.MainForm.SavePath.ToString())
-            My.Forms.MainForm.Logger.SaveMessage("Free space: " & Functions.FormatSize(driveInfoFreeSpace.AvailableFreeSpace))
+            Dim driveInfoFreeSpace As IO.DriveInfo = New IO.DriveInfo(My.Forms.frmMain.txtSavePath.Text)
+            My.Forms.frmMain.StatusDiskSize.Text = "Free space: " & Functions.FormatSize(driveInfoFreeSpace.AvailableFreeSpace)
 
             ' In auto-check mode the failed row is dropped entirely and the next check starts at
             ' once.
-            If Functions.AutoCheck Then
+            If Functions.BatchActive Then
                 progressValues.Remove(item)
                 downloadUrls.Remove(item)
                 item.Remove()
-                My.Forms.MainForm.PostProcess.NextCheck(My.Forms.MainForm)
+                My.Forms.frmMain.lvwBatch.NextCheck(My.Forms.frmMain)
                 Exit Sub
             ElseIf My.Settings.RemoveDownErr Then
                 progressValues.Remove(item)
@@ -136,11 +136,11 @@ Public NotInheritable Class DownloadStatusListView
             progressValues.Remove(item)
             downloadUrls.Remove(item)
             downloaders.Remove(downloader)
-            Dim driveInfoFreeSpace As IO.DriveInfo = New IO.DriveInfo(My.Forms.MainForm.SavePath.ToString())
-            My.Forms.MainForm.Logger.SaveMessage("Free space: " & Functions.FormatSize(driveInfoFreeSpace.AvailableFreeSpace))
-            If Functions.AutoCheck Then
+            Dim driveInfoFreeSpace As IO.DriveInfo = New IO.DriveInfo(My.Forms.frmMain.txtSavePath.Text)
+            My.Forms.frmMain.StatusDiskSize.Text = "Free space: " & Functions.FormatSize(driveInfoFreeSpace.AvailableFreeSpace)
+            If Functions.BatchActive Then
                 item.Remove()
-                My.Forms.MainForm.PostProcess.NextCheck(My.Forms.MainForm)
+                My.Forms.frmMain.lvwBatch.NextCheck(My.Forms.frmMain)
                 Exit Sub
             ElseIf My.Settings.RemoveDownErr Then
                 item.Remove()
@@ -151,7 +151,7 @@ Public NotInheritable Class DownloadStatusListView
     Private Sub UpdateProgress(item As System.Windows.Forms.ListViewItem, State As DownloadState)
         ' In mode 0 the text is rewritten only when the percentage changes, for example several
         ' events all at 25% cause a single update. Other modes rewrite the text on every event.
-        If Functions.ProgressMode = 0 Then
+        If Functions.UpdateRealTime = 0 Then
 
             Dim lastProgress As String = progressValues(item)
 
@@ -232,7 +232,7 @@ Public NotInheritable Class DownloadStatusListView
             ' their URL.
             If Me.Items(i).Selected And Me.Items(i).Tag Is Nothing Then
                 If Me.Items(i).ImageKey = "Stop" Or Me.Items(i).ImageKey = "Error" Then
-                    ResumeDownload(Me.Items(i), My.Forms.MainForm.SavePath.ToString() & Me.Items(i).Text)
+                    ResumeDownload(Me.Items(i), My.Forms.frmMain.txtSavePath.Text & Me.Items(i).Text)
                 End If
             End If
         Next

@@ -24,21 +24,21 @@ Public NotInheritable Class ListviewBatch
         Me.SmallImageList = Images
     End Sub
     Sub NextCheck(ByVal frm As frmMain)
-        If Autobatch = False Then Exit Sub
+        If BatchActive = False Then Exit Sub
         ' With more than 14 downloads pending, no fetch starts. The batch continues only when
         ' NextCheck is called again.
-        If Frm.DownloadList.Items.Count > 14 Then Exit Sub
+        If Frm.lvwDownloads.Items.Count > 14 Then Exit Sub
         If Me.Items.Count >= 1 Then
             ' Marks the head item as the one being fetched. Completed_Page4 always works on item
             ' 0.
             Me.Items.Item(0).ImageKey = "BatchAdd"
-            SetStatus("Fetching page: " & Me.Items.Item(0).Text, Color.Green, False)
+            WriteLog("Fetching page: " & Me.Items.Item(0).Text, Color.Green, False)
             Dim WC As New WebClient()
             AddHandler WC.DownloadStringCompleted, AddressOf Me.Completed_Page4
             If My.Settings.EnableProxy = True Then
                 Dim WProxy As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
                 If My.Settings.ProxyRequiresLogin = True Then
-                    WProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, DecryptText(My.Settings.ProxyPassword, ""))
+                    WProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
                 End If
                 WC.Proxy = WProxy
             End If
@@ -55,49 +55,49 @@ Public NotInheritable Class ListviewBatch
         Dim Result As String
         Dim FLink As String = ""
         If e.Error IsNot Nothing Then
-            SetStatus(My.Resources.FindDownloadError & e.Error.GetBaseException.Message, Color.Red, False)
+            WriteLog(My.Resources.FindDownloadError & e.Error.GetBaseException.Message, Color.Red, False)
             Return
         End If
-        SetStatus("Reading download page...", Color.Green, False)
+        WriteLog("Reading download page...", Color.Green, False)
         Result = e.Result
-        SetStatus("Download Page Results: ", Color.Green, False)
+        WriteLog("Download Page Results: ", Color.Green, False)
         Dim Exact As Boolean = True
         ' Select Case True idiom: the first checked radio button in this order wins. If none is
         ' checked, fLink2 stays empty and the item is skipped.
         Select Case Exact
-            Case frmMain.rb240p.Checked
+            Case frmMain.BatchOpt1.Checked
                 fLink2 = GetfLink(Result, 0)
-            Case frmMain.rb360p.Checked
+            Case frmMain.BatchOpt2.Checked
                 fLink2 = GetfLink(Result, 1)
-            Case frmMain.rb720p.Checked
+            Case frmMain.BatchOpt3.Checked
                 fLink2 = GetfLink(Result, 2)
-            Case frmMain.rbMP4.Checked
+            Case frmMain.BatchOpt4.Checked
                 fLink2 = GetfLink(Result, 3)
-            Case frmMain.rb3GP.Checked
+            Case frmMain.BatchOpt5.Checked
                 fLink2 = GetfLink(Result, 4)
-            Case frmMain.rbMP3.Checked
+            Case frmMain.BatchOpt6.Checked
                 fLink2 = GetfLink(Result, 5)
         End Select
         ' Anything of 10 characters or fewer, including the empty string, counts as no link.
         If fLink2.Length <= 10 Then
-            If Me.Items.Count > 0 Then SetStatus(My.Resources.CouldNotRetrieve & Me.Items.Item(0).Text & "]", Color.Red, False)
+            If Me.Items.Count > 0 Then WriteLog(My.Resources.CouldNotRetrieve & Me.Items.Item(0).Text & "]", Color.Red, False)
             GoTo NextItem
         End If
-        SetStatus(My.Resources.FoundDownloadLink, Color.Green, False)
+        WriteLog(My.Resources.FoundDownloadLink, Color.Green, False)
         FLink = GetName(Result)
         ' Comparing with Nothing treats Nothing as "", so blank or whitespace-only names fail this
         ' check.
         If Trim(FLink) <> Nothing Then
-            SetStatus(My.Resources.FoundVideoNAME, Color.Green, False)
+            WriteLog(My.Resources.FoundVideoNAME, Color.Green, False)
             Name = GetName2(Result)
             If Trim(Name) <> Nothing Then
-                SetStatus(My.Resources.FoundNAME2, Color.Green, False)
+                WriteLog(My.Resources.FoundNAME2, Color.Green, False)
                 GoTo GoodEnough
             Else
-                SetStatus(My.Resources.CouldNotFindName2, Color.Red, False)
+                WriteLog(My.Resources.CouldNotFindName2, Color.Red, False)
             End If
         Else
-            SetStatus(My.Resources.CouldNotRetrieveVideoName, Color.Red, False)
+            WriteLog(My.Resources.CouldNotRetrieveVideoName, Color.Red, False)
         End If
         GoTo NextItem
 GoodEnough:
@@ -111,13 +111,13 @@ GoodEnough:
                 ConVertEventName = Name & " - " & FLink
         End Select
         ' The folder text is concatenated directly, so it must already end with a path separator.
-        If File.Exists(frmMain.SaveFolderTextBox.Text & ConVertEventName & Extension) Then
-            SetStatus(My.Resources.VideoPreviouslyConverted & ConVertEventName & Extension & My.Resources.VideoPreviouslyConverted2, Color.Orange, False)
-        ElseIf frmMain.DownloadList.Items.ContainsKey(ConVertEventName & Extension) Then
-            SetStatus(My.Resources.FileIsDownload & ConVertEventName & Extension & My.Resources.VideoPreviouslyConverted2, Color.Orange, False)
+        If File.Exists(frmMain.txtSavePath.Text & ConVertEventName & Extension) Then
+            WriteLog(My.Resources.VideoPreviouslyConverted & ConVertEventName & Extension & My.Resources.VideoPreviouslyConverted2, Color.Orange, False)
+        ElseIf frmMain.lvwDownloads.Items.ContainsKey(ConVertEventName & Extension) Then
+            WriteLog(My.Resources.FileIsDownload & ConVertEventName & Extension & My.Resources.VideoPreviouslyConverted2, Color.Orange, False)
         Else
-            SetStatus("Adding download: " & ConVertEventName & Extension, Color.Green, False)
-            frmMain.DownloadList.AddDownload(fLink2, frmMain.SaveFolderTextBox.Text & ConVertEventName & Extension, ConVertEventName & Extension)
+            WriteLog("Adding download: " & ConVertEventName & Extension, Color.Green, False)
+            frmMain.lvwDownloads.AddDownload(fLink2, frmMain.txtSavePath.Text & ConVertEventName & Extension, ConVertEventName & Extension)
         End If
 ' The head item is removed whether it was added, skipped or failed.
 NextItem:
@@ -125,9 +125,9 @@ NextItem:
             Me.Items.Item(0).Remove()
         End If
         If Me.Items.Count = 0 Then ' Batch done
-            Autobatch = False
-            frmMain.AutobatchButton.ToolTipText = My.Resources.BatchFileText
-            SetStatus(My.Resources.BatchDone2, Color.Green, False)
+            BatchActive = False
+            frmMain.cmdBatchMode.Text = My.Resources.BatchFileText
+            WriteLog(My.Resources.BatchDone2, Color.Green, False)
         Else
             ' NextCheck only starts another async fetch and returns, so the stack does not grow
             ' with queue length.
@@ -141,7 +141,7 @@ NextItem:
             Dim WHAT As String = "<TITLE>" 'we are starting with '
             Dim UNTILL As String = "<" 'untill '
             Dim START As Integer = 0
-            Dim RESULT As String = CleanFileName(StrBet(WebPage, WHAT, UNTILL, START))
+            Dim RESULT As String = ToFileName(GetSplitString(WebPage, WHAT, UNTILL, START))
             If RESULT = String.Empty Then Return String.Empty ' gets the name2
             Return ((RESULT))
         Catch ex As Exception
@@ -154,7 +154,7 @@ NextItem:
             Dim WHAT As String = "GetDownloadLink~" 'we are starting with '
             Dim UNTILL As String = "<" 'untill '
             Dim START As Integer = 0
-            Dim RESULT As String = CleanFileName(StrBet(WebPage, WHAT, UNTILL, START))
+            Dim RESULT As String = ToFileName(GetSplitString(WebPage, WHAT, UNTILL, START))
             If RESULT = String.Empty Then Return String.Empty
             Return ((RESULT))
         Catch ex As Exception
@@ -171,7 +171,7 @@ NextItem:
         Dim SplitString() As String = Nothing ' Splits the string
         Dim VideoId As String = GetVideoId(Webpage)
         Dim Quality As Integer
-        Href = StrBet(Webpage, "<FORM TARGET=", "<PARAM NAME=", 0) 'transferring the main form to a variable to work with
+        Href = GetSplitString(Webpage, "<FORM TARGET=", "<PARAM NAME=", 0) 'transferring the main form to a variable to work with
         Href = DecodeUrl(Href)
         If Href <> Nothing Then SplitString = Split(Href, "<BR>") ' SPLIT ALL THE ROWS
         Wording = False
@@ -241,7 +241,7 @@ NoMoreLinks: ' When nothing found above.
         If IsNothing(P1) = False Then
             Dim MM As ListViewItem = GetItemAt(P1.X, P1.Y)
             If IsNothing(MM) = False Then
-                Dim menu As ContextMenuStrip = frmMain.BatchContextMenu
+                Dim menu As ContextMenuStrip = frmMain.MenuBatch
                 menu.Show(Me, New Point(e.X, e.Y))
             End If
         End If

@@ -80,7 +80,7 @@ Namespace WindowsApplication1
                     ' address must supply any separator.
                     Dim PROXY As New WebProxy(My.Settings.ProxyAddress & "" & My.Settings.ProxyPort)
                     If My.Settings.ProxyRequiresLogin Then
-                        PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, DecryptString(My.Settings.ProxyPassword, ""))
+                        PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
                     End If
                     client.Proxy = PROXY
                 End If
@@ -91,7 +91,7 @@ Namespace WindowsApplication1
                 ' Request 2 pages of search results
                 client.DownloadStringAsync(New Uri(strURL & "&page=" & i.ToString()))
 
-                sLog("" & strURL & "&page=" & i.ToString(), Color.Black, False)
+                WriteLog("" & strURL & "&page=" & i.ToString(), Color.Black, False)
 
                 i = i + 1
                 If i > 2 Then Exit Do
@@ -122,7 +122,7 @@ Namespace WindowsApplication1
             If My.Settings.EnableProxy Then
                 Dim PROXY As New WebProxy(My.Settings.ProxyAddress & "" & My.Settings.ProxyPort)
                 If My.Settings.ProxyRequiresLogin Then
-                    PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, DecryptString(My.Settings.ProxyPassword, ""))
+                    PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
                 End If
                 client.Proxy = PROXY
             End If
@@ -145,7 +145,7 @@ Namespace WindowsApplication1
             If e.Error IsNot Nothing Then
                 ' Returning here skips the toggle below, so the other page's reply no longer
                 ' counts as the last one.
-                sLog("No internet connection available!" & e.Error.Message.ToString(), Color.Red, False)
+                WriteLog("No internet connection available!" & e.Error.Message.ToString(), Color.Red, False)
                 Exit Sub
             End If
 
@@ -217,7 +217,7 @@ Namespace WindowsApplication1
             If bFirstPage = True Then
                 ' On the final reply this count covers every page parsed since the last reset.
                 If colTitle.Count = 0 Then
-                    sLog("", Color.Orange, False)
+                    WriteLog("", Color.Orange, False)
                     Dim result As DialogResult = MessageBox.Show("Search did not return any results.", "Filtering Response", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
@@ -325,7 +325,7 @@ Namespace WindowsApplication1
                 strReturn = GetSplitString(strText, strContent, strContentEnd, strLoopToken)
 
                 If strReturn = String.Empty Then
-                    sLog("", Color.Red, False)
+                    WriteLog("", Color.Red, False)
                     Return String.Empty
                 Else
                     Return "" & strReturn
@@ -349,7 +349,7 @@ Namespace WindowsApplication1
                 strReturn = StripHTML(GetSplitString(strText, strContent, strContentEnd, strLoopToken))
 
                 If strReturn = String.Empty Then
-                    sLog("", Color.Red, False)
+                    WriteLog("", Color.Red, False)
                     Return String.Empty
                 Else
                     Return strReturn
@@ -371,7 +371,7 @@ Namespace WindowsApplication1
                 strReturn = "<a href=""/watch?v=" & GetSplitString(strText, strContent, strContentEnd, strLoopCounter)
 
                 If strReturn = String.Empty Then
-                    sLog("", Color.Red, False)
+                    WriteLog("", Color.Red, False)
                     Return String.Empty
                 Else
                     Return strReturn

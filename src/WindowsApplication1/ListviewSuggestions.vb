@@ -57,7 +57,7 @@ Public NotInheritable Class ListviewSuggestions
 
             ' Marks loading as in progress; AddImageToListView clears it once every image is added
             ' or when adding one fails.
-            modContentGrabber.InvokationFlag = True
+            modContentGrabber.IsLoadingRelated = True
 
             Me.m_ImageList.Images.Clear()
 
@@ -149,7 +149,7 @@ Public NotInheritable Class ListviewSuggestions
                     If My.Settings.ProxyRequiresLogin Then
 
                         ' The stored password is decrypted each time a request is set up.
-                        wcProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, modContentGrabber.DecryptString(My.Settings.ProxyPassword, ""))
+                        wcProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, modContentGrabber.AESDecrypt(My.Settings.ProxyPassword, ""))
 
                     End If
 
@@ -202,7 +202,7 @@ Public NotInheritable Class ListviewSuggestions
 
         Catch ex As Exception
 
-            modContentGrabber.CustomMessageBox(": **2837**" & ex.ToString, GroupName, False)
+            modContentGrabber.CustomMessageBox(": **2837**" & ex.ToString, AppName, False)
 
         End Try
 
@@ -222,14 +222,14 @@ Public NotInheritable Class ListviewSuggestions
 
             If Me.m_ImageList.Images.Count = Me.m_KeysCollection.Count Then
 
-                modContentGrabber.InvokationFlag = False
+                modContentGrabber.IsLoadingRelated = False
 
             End If
         Catch ex As Exception
 
-            modContentGrabber.InvokationFlag = False
+            modContentGrabber.IsLoadingRelated = False
 
-            modContentGrabber.CustomMessageBox(": **2888**" & ex.ToString, GroupName, False)
+            modContentGrabber.CustomMessageBox(": **2888**" & ex.ToString, AppName, False)
 
         End Try
 
@@ -244,11 +244,11 @@ Public NotInheritable Class ListviewSuggestions
 
             Dim strBase As String = "http://i.ytimg.com/vi/"
 
-            Dim strResult As String = modContentGrabber.GetSplit(strText, strBase, ImageParser, 0)
+            Dim strResult As String = modContentGrabber.GetSplitString(strText, strBase, ImageParser, 0)
 
             If strResult = String.Empty Then
 
-                modContentGrabber.CustomMessageBox(": **2926**: Unable to parse the image url..", GroupName, False)
+                modContentGrabber.CustomMessageBox(": **2926**: Unable to parse the image url..", AppName, False)
 
                 Return String.Empty
 
@@ -272,11 +272,11 @@ Public NotInheritable Class ListviewSuggestions
             Dim strEndVideoQuery As String = "</span>"
 
             ' Takes the text inside the first left-to-right span and HTML-decodes it.
-            Dim strResult As String = modContentGrabber.HtmlDecode(modContentGrabber.GetSplit(strText, strVideoQuery, strEndVideoQuery, 0))
+            Dim strResult As String = modContentGrabber.HtmlDecode(modContentGrabber.GetSplitString(strText, strVideoQuery, strEndVideoQuery, 0))
 
             If strResult = String.Empty Then
 
-                modContentGrabber.CustomMessageBox(": **2950**: Unable to parse the video query from the page title..", GroupName, False)
+                modContentGrabber.CustomMessageBox(": **2950**: Unable to parse the video query from the page title..", AppName, False)
 
                 Return String.Empty
 
@@ -300,18 +300,18 @@ Public NotInheritable Class ListviewSuggestions
 
             Dim strEndVideoUrl As String = """"
 
-            Dim strResult As String = modContentGrabber.GetSplit(strText, strVideoUrl, strEndVideoUrl, 0)
+            Dim strResult As String = modContentGrabber.GetSplitString(strText, strVideoUrl, strEndVideoUrl, 0)
 
             If strResult = String.Empty Then
 
-                modContentGrabber.CustomMessageBox(": **2974**: Unable to parse the video url from the page title..", GroupName, False)
+                modContentGrabber.CustomMessageBox(": **2974**: Unable to parse the video url from the page title..", AppName, False)
 
                 Return String.Empty
 
             End If
 
             ' The video id parsed from the link is appended to the default watch address.
-            Return GetDefaultVideoUrl & strResult
+            Return My.Resources.resUrlPrefix & strResult
 
         Catch e As Exception
 

@@ -19,7 +19,7 @@ Public NotInheritable Class frmHistory
             Exit Sub
         End If
 
-        If Not IO.File.Exists(AppPath & "\history.txt") Then
+        If Not IO.File.Exists(AppDataFolder & "\history.txt") Then
             ToolStripStatusLabel.Text = "No hay historial"
             Exit Sub
         End If
@@ -29,7 +29,7 @@ Public NotInheritable Class frmHistory
         Dim Item As ListViewItem
 
         Try
-            Lines = IO.File.ReadAllLines(AppPath & "\history.txt")
+            Lines = IO.File.ReadAllLines(AppDataFolder & "\history.txt")
             ToolStripProgressBar.Minimum = 0
             ' Counter rises by one per accepted line, so it reaches Maximum only after the last
             ' line.
@@ -69,8 +69,8 @@ Public NotInheritable Class frmHistory
             Else
                 ToolStripStatusLabel.Text = "Historial desactivado"
             End If
-            If IO.File.Exists(AppPath & "\history.txt") Then
-                IO.File.Delete(AppPath & "\history.txt")
+            If IO.File.Exists(AppDataFolder & "\history.txt") Then
+                IO.File.Delete(AppDataFolder & "\history.txt")
             End If
             MessageBox.Show("El archivo de historial no es vÃ¡lido.", "YouTube HD Transfer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
@@ -106,7 +106,7 @@ Public NotInheritable Class frmHistory
         If BackupHisto = False Then Exit Sub
 
         Try
-            StreamWriter1 = IO.File.CreateText(AppPath & "\history.txt")
+            StreamWriter1 = IO.File.CreateText(AppDataFolder & "\history.txt")
             Dim i As Integer
             For i = 0 To TextHistory.Items.Count - 1
 
@@ -159,8 +159,8 @@ Public NotInheritable Class frmHistory
         ' The prefix is 31 characters, so the link must carry at least 11 more; shorter or other
         ' links are ignored.
         If str.Length >= 42 Then
-            If str.Substring(0, 31) = "http://www.youtube.com/watch?v=" Then
-                frmMain.ComboList1.Text = str
+            If str.Substring(0, 31) = My.Resources.resUrlPrefix Then
+                frmMain.txtYouTube.Text = str
                 Application.DoEvents()
 
                 Me.Close()

@@ -9,13 +9,13 @@ Partial Public Class frmMain
 
     Private Sub GetShowDataCompleted(ByVal sender As Object, ByVal e As DownloadStringCompletedEventArgs)
         ' Detach first so this handler runs once per request; the next fetch must attach it again.
-        RemoveHandler TVShowList.DownloadStringCompleted, AddressOf GetShowDataCompleted
+        RemoveHandler WebClient.DownloadStringCompleted, AddressOf GetShowDataCompleted
 
         Me.Text = ""
 
         ' Reading e.Result after a failed download throws, so leave before touching it.
         If e.Error IsNot Nothing Then
-            WriteStatus("" & e.Error.GetBaseException().Message, Color.Red, False)
+            WriteLog("" & e.Error.GetBaseException().Message, Color.Red, False)
 
             If My.Settings.EnableProxy Then
                 MessageBox.Show(e.Error.GetBaseException().Message & "", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -33,10 +33,10 @@ Partial Public Class frmMain
         NameCount = 0
         FoundMatch = False
 
-        WriteStatus("", Color.Black, False)
+        WriteLog("", Color.Black, False)
 
         If PageSource.Contains("") Then
-            WriteStatus("", Color.Orange, False)
+            WriteLog("", Color.Orange, False)
 
             If MessageBox.Show("", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 ' Let the form repaint the title and status before the WinInet fetch, which blocks
@@ -44,27 +44,27 @@ Partial Public Class frmMain
                 Application.DoEvents()
                 Me.Text = ""
 
-                WriteStatus("" & txtLink.Text, Color.Black, False)
+                WriteLog("" & txtYouTube.Text, Color.Black, False)
 
                 Dim WinInet As New modWinInet()
-                PageSource = WinInet.GetHttpFile(txtLink.Text)
+                PageSource = WinInet.GetHttpFile(txtYouTube.Text)
 
                 Me.Text = ""
 
                 ' A page under 1000 characters is treated as a failed fetch.
                 If PageSource.Length < 1000 Or PageSource.Contains("") Then
                     MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    WriteStatus("", Color.Red, False)
+                    WriteLog("", Color.Red, False)
                     Me.Text = ""
                     Exit Sub
                 End If
             Else
-                WriteStatus("", Color.Black, False)
+                WriteLog("", Color.Black, False)
                 Exit Sub
             End If
         End If
 
-        WriteStatus("", Color.Black, False)
+        WriteLog("", Color.Black, False)
 
         ' The details are parsed before the formats, and either one failing leaves the download
         ' button disabled.
@@ -76,21 +76,21 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        ilTitle.SetInfo("", VideoInfo.Title)
-        ilAuthor.SetInfo("", VideoInfo.Author)
-        ilPublished.SetInfo("", VideoInfo.Published)
-        ilViews.SetInfo("", VideoInfo.Views)
-        ilRating.SetInfo("", VideoInfo.Rating)
-        ilDescription.SetInfo("", VideoInfo.Description)
+        lblTitle.SetInfo("", CurrentVideo.Title)
+        lblAuthor.SetInfo("", CurrentVideo.Author)
+        lblPublished.SetInfo("", CurrentVideo.Published)
+        lblViews.SetInfo("", CurrentVideo.Views)
+        lblRating.SetInfo("", CurrentVideo.Rating)
+        lblDescription.SetInfo("", CurrentVideo.Description)
 
         ' Paint the details before the related list is built.
         Application.DoEvents()
 
-        If Not chkNoRelated.Checked Then
-            ctrlRelated.GrabRelated(PageSource)
+        If Not chkHold.Checked Then
+            lvwSuggestions.GrabRelated(PageSource)
         End If
 
-        btnDownload.Enabled = True
+        cmdDownload.Enabled = True
     End Sub
 
     Private Sub btnWatch_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -102,58 +102,58 @@ Partial Public Class frmMain
         FileExt = ""
         NameCount = 0
 
-        If txtSaveFolder.Text = Nothing Then
-            If Not ChooseSaveFolder() Then
+        If txtSavePath.Text = Nothing Then
+            If Not OpenDirBrowser() Then
                 Exit Sub
             End If
         End If
 
-        Dim FolderReady As Boolean = CheckFolder(txtSaveFolder.Text)
+        Dim FolderReady As Boolean = DirExists(txtSavePath.Text)
 
         ' Each format button's Tag holds its link. The first checked button wins, and with none
         ' checked FileLink stays empty.
         Select Case True
-            Case rbFormat1.Checked
-                FileLink = CStr(rbFormat1.Tag)
+            Case opt1.Checked
+                FileLink = CStr(opt1.Tag)
                 FileExt = ""
-            Case rbFormat2.Checked
-                FileLink = CStr(rbFormat2.Tag)
+            Case opt2.Checked
+                FileLink = CStr(opt2.Tag)
                 FileExt = ""
-            Case rbFormat3.Checked
-                FileLink = CStr(rbFormat3.Tag)
+            Case opt3.Checked
+                FileLink = CStr(opt3.Tag)
                 FileExt = ""
-            Case rbFormat4.Checked
-                FileLink = CStr(rbFormat4.Tag)
+            Case opt4.Checked
+                FileLink = CStr(opt4.Tag)
                 FileExt = ""
-            Case rbFormat5.Checked
-                FileLink = CStr(rbFormat5.Tag)
+            Case opt5.Checked
+                FileLink = CStr(opt5.Tag)
                 FileExt = ""
-            Case rbFormat6.Checked
-                FileLink = CStr(rbFormat6.Tag)
+            Case opt6.Checked
+                FileLink = CStr(opt6.Tag)
                 FileExt = ""
         End Select
 
         ' Any setting other than 0, 1 or 2 leaves FileName empty.
         Select Case My.Settings.FileName
             Case 0
-                FileName = VideoInfo.Title
+                FileName = CurrentVideo.Title
             Case 1
-                FileName = VideoInfo.VideoID
+                FileName = CurrentVideo.VideoID
             Case 2
-                FileName = VideoInfo.VideoID & "" & VideoInfo.Title
+                FileName = CurrentVideo.VideoID & "" & CurrentVideo.Title
         End Select
 
         FileName = ToFileName(FileName)
 
         ' Queue entries are keyed by file name plus extension, so the same file cannot be queued
         ' twice.
-        If lvDownloads.Items.ContainsKey(FileName & FileExt) Then
+        If lvwDownloads.Items.ContainsKey(FileName & FileExt) Then
             MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
         ' Folder and name are joined with no separator, so the folder text must end with one.
-        If File.Exists(txtSaveFolder.Text & FileName & FileExt) Then
+        If File.Exists(txtSavePath.Text & FileName & FileExt) Then
             frmOverwrite.ShowDialog()
 
             ' 0 cancels, 1 deletes the old file, and 2 queues it without deleting.
@@ -162,45 +162,29 @@ Partial Public Class frmMain
                     Exit Sub
                 Case 1
                     ' Check again because the file may have gone while the dialog was open.
-                    If File.Exists(txtSaveFolder.Text & FileName & FileExt) Then
-                        File.Delete(txtSaveFolder.Text & FileName & FileExt)
+                    If File.Exists(txtSavePath.Text & FileName & FileExt) Then
+                        File.Delete(txtSavePath.Text & FileName & FileExt)
                     End If
                 Case 2
             End Select
         End If
 
-        WriteStatus("" & FileName & FileExt, Color.Black, False)
+        WriteLog("" & FileName & FileExt, Color.Black, False)
 
-        lvDownloads.AddDownload(FileLink, txtSaveFolder.Text & FileName & FileExt, FileName & FileExt)
+        lvwDownloads.AddDownload(FileLink, txtSavePath.Text & FileName & FileExt, FileName & FileExt)
     End Sub
-
-    ''' <summary>
-    ''' Null or empty input is returned unchanged. Each invalid character becomes "_", so "a/b:c"
-    ''' gives "a_b_c".
-    ''' </summary>
-    Private Function ToFileName(ByVal Name As String) As String
-        If String.IsNullOrEmpty(Name) Then
-            Return Name
-        End If
-
-        For Each InvalidChar As Char In Path.GetInvalidFileNameChars()
-            Name = Name.Replace(InvalidChar, "_"c)
-        Next
-
-        Return Name
-    End Function
 
     Private Sub frmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         Dim FormPoint As Point
 
         If Not My.Settings.NoExitBox Then
-            If lvDownloads.Items.Count <> 0 Then
+            If lvwDownloads.Items.Count <> 0 Then
                 Dim CloseMe As Integer = 0
 
                 ' Only the first matching item prompts, and one answer covers all downloads.
                 ' Answering No cancels the close and skips saving state.
-                For X As Integer = CloseMe To lvDownloads.Items.Count - 1
-                    Select Case lvDownloads.Items(X).ImageKey
+                For X As Integer = CloseMe To lvwDownloads.Items.Count - 1
+                    Select Case lvwDownloads.Items(X).ImageKey
                         Case ""
                             If MessageBox.Show("Active downloads are present, do you wish to exit?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                                 e.Cancel = True

@@ -5,62 +5,45 @@ Namespace WindowsApplication1
 Partial Public NotInheritable Class frmMain
     Inherits Form
 
-    Private imgListTubeArt As ImageList
-
 #Region "Private Functions"
 
     Private Sub frmMain_Load(sender As Object, e As System.EventArgs)
         With Me
             .lblTitle.Text = GetString(12084) & Application.ProductVersion & GetString(1580)
-            .lblTubeLabel.Text = GetString(1561) & Application.ProductVersion & GetString(12127)
-            Common.WriteLog(GetString(12142) & Application.ProductVersion & GetString(1580), Now, False)
+            .StatusVersion.Text = GetString(1561) & Application.ProductVersion & GetString(12127)
+            Common.WriteLog(GetString(12142) & Application.ProductVersion & GetString(1580), Color.Black, False)
             Common.UpdateRealTime = My.Settings.UpdateRealTime
 
-            .imgListTubeArt.ColorDepth = _
-                System.Windows.Forms.ColorDepth.Depth32Bit
-            Dim _ImageSize As Size
-            _ImageSize.Height = 16
-            _ImageSize.Width = 16
-            .imgListTubeArt.ImageSize = _ImageSize
-
-            .imgListTubeArt.Images.Add(GetString(263), My.Resources._Start)
-            .imgListTubeArt.Images.Add(GetString(362), My.Resources._Stop)
-            .imgListTubeArt.Images.Add(GetString(410), My.Resources._Finished)
-            .imgListTubeArt.Images.Add(GetString(299), My.Resources._Error)
-            .listDownloadTubeArt.SmallImageList = .imgListTubeArt
-
-            .imgListIconsTabs.ColorDepth = _
+            .imgTabs.ColorDepth = _
                 System.Windows.Forms.ColorDepth.Depth32Bit
             Dim _IconSize As Size
             _IconSize.Height = 16
             _IconSize.Width = 16
-            .imgListIconsTabs.ImageSize = _IconSize
+            .imgTabs.ImageSize = _IconSize
 
-            .imgListIconsTabs.Images.Add(GetString(12205), My.Resources.TabYouTube)
-            .imgListIconsTabs.Images.Add(GetString(12226), My.Resources.TabPreview)
-            .imgListIconsTabs.Images.Add(GetString(12247), My.Resources.TabSearch)
-            .imgListIconsTabs.Images.Add(GetString(12266), My.Resources.TabHistory)
-            .imgListIconsTabs.Images.Add(GetString(12287), My.Resources.TabBatch)
-            .imgListIconsTabs.Images.Add(GetString(12304), My.Resources.TabLog)
+            .imgTabs.Images.Add(GetString(12205), My.Resources.TabYouTube)
+            .imgTabs.Images.Add(GetString(12226), My.Resources.TabPreview)
+            .imgTabs.Images.Add(GetString(12247), My.Resources.TabSearch)
+            .imgTabs.Images.Add(GetString(12266), My.Resources.TabHistory)
+            .imgTabs.Images.Add(GetString(12287), My.Resources.TabBatch)
+            .imgTabs.Images.Add(GetString(12304), My.Resources.TabLog)
 
-            ' These keys must match those added to imgListIconsTabs above, and the page order 0 to
+            ' These keys must match those added to imgTabs above, and the page order 0 to
             ' 5 must match the tab layout.
-            .TabControl1.TabPages(0).ImageKey = GetString(12205)
-            .TabControl1.TabPages(1).ImageKey = GetString(12226)
-            .TabControl1.TabPages(2).ImageKey = GetString(12247)
-            .TabControl1.TabPages(3).ImageKey = GetString(12266)
-            .TabControl1.TabPages(4).ImageKey = GetString(12287)
-            .TabControl1.TabPages(5).ImageKey = GetString(12304)
+            .TabControl.TabPages(0).ImageKey = GetString(12205)
+            .TabControl.TabPages(1).ImageKey = GetString(12226)
+            .TabControl.TabPages(2).ImageKey = GetString(12247)
+            .TabControl.TabPages(3).ImageKey = GetString(12266)
+            .TabControl.TabPages(4).ImageKey = GetString(12287)
+            .TabControl.TabPages(5).ImageKey = GetString(12304)
 
-            Common.ThumbnailList.ColorDepth = Windows.Forms.ColorDepth.Depth32Bit
+            ThumbnailImages.ColorDepth = Windows.Forms.ColorDepth.Depth32Bit
             ' Every thumbnail added to this list is scaled to 120x90.
-            Common.ThumbnailList.ImageSize = New Size(120, 90)
-            .dlTubeArt.SmallImageList = Common.ThumbnailList
+            ThumbnailImages.ImageSize = New Size(120, 90)
+            .lvwHistory.SmallImageList = ThumbnailImages
 
             Dim HistoryLoaded As Boolean = Common.LoadHistory()
-            Common.SubscribeAsPresenter(Me)
 
-            Common.ShowPreview(.ActivePresetVideo)
 
             ' Runs before FormSize and SavePath are read below, so those reads see the upgraded
             ' settings.
@@ -79,19 +62,6 @@ Partial Public NotInheritable Class frmMain
             ' downloads are not capped.
             ServicePointManager.DefaultConnectionLimit = 25
 
-            ' Zero width hides the index columns while their values stay readable in each row.
-            .colBatchIndex.Width = 0
-            .colDownloadIndex.Width = 0
-            .colHistoryIndex.Width = 0
-            .colSearchIndex.Width = 0
-
-            .txtBatchSearch.SetCueText(GetString(4723), "")
-            .txtDownloadSearch.SetCueText(GetString(4691), "")
-            .txtLogSearch.SetCueText(GetString(4651), "")
-            .txtHistorySearch.SetCueText(GetString(4613), "")
-            .txtPreviewSearch.SetCueText(GetString(4581), "")
-            .txtSearch.SetCueText(GetString(9306), "")
-
             Dim OutputPath As String = My.Settings.SavePath
             ' The length check keeps Substring from getting index -1 on an empty path. An empty
             ' path also fails Directory.Exists, so the save folder is left unset.
@@ -103,13 +73,13 @@ Partial Public NotInheritable Class frmMain
                 End If
             End If
             If Directory.Exists(OutputPath) Then
-                If Common.ValidPath(OutputPath) = True Then
+                If DirExists(OutputPath) = True Then
 
-                    .txtSaveTo.Text = OutputPath
+                    .txtSavePath.Text = OutputPath
                     ' DriveInfo resolves the drive holding this folder, and its free space is
                     ' shown.
                     Dim DrivePath As DriveInfo = New DriveInfo(OutputPath)
-                    .lblSpace.Text = GetString(310) & Common.FormatBytes(DrivePath.TotalFreeSpace)
+                    .StatusDiskSize.Text = GetString(310) & FormatSize(DrivePath.TotalFreeSpace)
 
                 End If
             End If
@@ -126,12 +96,12 @@ Partial Public NotInheritable Class frmMain
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub mnuPreviewVideo_Click(sender As Object, e As System.EventArgs)
-        Common.WriteLog(GetString(12320) & Common.CurrentVideo.Title, Now, False)
+        Common.WriteLog(GetString(12320) & Common.CurrentVideo.Title, Color.Black, False)
         ' Loading into level 0 replaces whatever movie is playing. CurrentVideo must be set before
         ' this menu runs.
-        FlashPlayer.LoadMovie(0, GetString(12339) & Common.CurrentVideo.VideoID)
-        TabControl1.SelectedTab = TabPreview
-        btnStopPreview.Enabled = True
+        SF.LoadMovie(0, GetString(12339) & Common.CurrentVideo.VideoID)
+        TabControl.SelectedTab = TPreview
+        cmdRemove.Enabled = True
     End Sub
     ''' <summary>
     ''' Stops the preview player
@@ -140,10 +110,10 @@ Partial Public NotInheritable Class frmMain
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub mnuStopPreview_Click(sender As Object, e As System.EventArgs)
-        Common.WriteLog(GetString(12390), Now, False)
-        btnStopPreview.Enabled = False
+        Common.WriteLog(GetString(12390), Color.Black, False)
+        cmdRemove.Enabled = False
         ' Stopping works by loading a different movie into level 0 over the preview.
-        FlashPlayer.LoadMovie(0, GetString(12423))
+        SF.LoadMovie(0, GetString(12423))
     End Sub
     ''' <summary>
     ''' Handle's pasting a video URL
@@ -165,7 +135,7 @@ Partial Public NotInheritable Class frmMain
                 If Len(_String) >= 42 Then
                     If _String.Substring(0, 31) = GetString(2834) Then
 
-                        txtVideoUrl.Text = _String
+                        txtYouTube.Text = _String
                     Else
 
                         Dim _MsgBox As DialogResult

@@ -7,33 +7,33 @@ Partial Public NotInheritable Class frmMain
     Dim fd As SaveFileDialog
 
     Private Sub mnuData_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
-        mnuData.Close()
+        MenuLog.Close()
 
         Select Case Trim(e.ClickedItem.Name)
-            Case "mnuFMTCopy"
-                Dim s As String = ListView1.SelectedText
+            Case "SelectedRTBtoClipboard"
+                Dim s As String = RTBLog.SelectedText
                 ' The control keeps line breaks as LF only, so they are widened to CRLF for other
                 ' Windows programs.
                 s = s.Replace(vbLf, Environment.NewLine)
                 If s <> "" Then
                     My.Computer.Clipboard.SetText(s, TextDataFormat.Text)
                 End If
-            Case "mnuLinkCopy"
-                Dim s As String = ListView1.Text
+            Case "FullRTBtoClipboard"
+                Dim s As String = RTBLog.Text
                 s = s.Replace(vbLf, Environment.NewLine)
                 If s <> "" Then
                     My.Computer.Clipboard.SetText(s, TextDataFormat.Text)
                 End If
-            Case "mnuLinkTitleCopy"
+            Case "ErrorsRTBtoClipboard"
                 Dim s As String = Nothing
-                For Each line As String In ListView1.Lines
+                For Each line As String In RTBLog.Lines
                     If line.Trim <> Nothing Then
                         ' Find returns the first match, so a repeated line always tests the colour
                         ' of its first occurrence. This also moves the user's selection.
-                        ListView1.SelectionStart = ListView1.Find(line.Trim)
-                        ListView1.SelectionLength = line.Trim.Length
+                        RTBLog.SelectionStart = RTBLog.Find(line.Trim)
+                        RTBLog.SelectionLength = line.Trim.Length
                         ' Only lines shown in blue are collected as titles.
-                        If ListView1.SelectionColor = Color.Blue Then
+                        If RTBLog.SelectionColor = Color.Blue Then
                             s = s & line.Trim & vbCrLf
                         End If
                     End If
@@ -44,7 +44,7 @@ Partial Public NotInheritable Class frmMain
                     ' becomes "a" & vbCrLf & "b".
                     My.Computer.Clipboard.SetText(s.Substring(0, s.Length - 2), TextDataFormat.Text)
                 End If
-            Case "mnuSave"
+            Case "FullRTBtoDisk"
                 fd.Filter = "Text File|*.txt"
                 fd.OverwritePrompt = True
                 ' The name is cleared so a cancelled dialog leaves it empty and the check below
@@ -54,8 +54,8 @@ Partial Public NotInheritable Class frmMain
                 fd.ShowDialog()
 
                 If fd.FileName = Nothing Then Exit Sub
-                ListView1.SaveFile(fd.FileName, RichTextBoxStreamType.PlainText)
-            Case "mnuLinkCSV"
+                RTBLog.SaveFile(fd.FileName, RichTextBoxStreamType.PlainText)
+            Case "SelectedRTBtoDisk"
                 fd.Filter = "Text File|*.txt"
                 fd.OverwritePrompt = True
                 fd.FileName = Nothing
@@ -63,10 +63,10 @@ Partial Public NotInheritable Class frmMain
                 fd.ShowDialog()
 
                 If fd.FileName = Nothing Then Exit Sub
-                Dim s As String = ListView1.Text
+                Dim s As String = RTBLog.Text
                 s = s.Replace(vbLf, Environment.NewLine)
                 File.WriteAllText(fd.FileName, s)
-            Case "mnuTitleCSV"
+            Case "ErrorsRTBtoDisk"
                 fd.Filter = "Text File|*.txt"
                 fd.OverwritePrompt = True
                 fd.FileName = Nothing
@@ -76,11 +76,11 @@ Partial Public NotInheritable Class frmMain
                 If fd.FileName = Nothing Then Exit Sub
                 Dim titles As List(Of String) = New List(Of String)
 
-                For Each line As String In ListView1.Lines
+                For Each line As String In RTBLog.Lines
                     If line.Trim <> "" Then
-                        ListView1.SelectionStart = ListView1.Find(line.Trim)
-                        ListView1.SelectionLength = line.Trim.Length
-                        If ListView1.SelectionColor = Color.Blue Then
+                        RTBLog.SelectionStart = RTBLog.Find(line.Trim)
+                        RTBLog.SelectionLength = line.Trim.Length
+                        If RTBLog.SelectionColor = Color.Blue Then
                             titles.Add(line.Trim)
                         End If
                     End If
@@ -93,50 +93,39 @@ Partial Public NotInheritable Class frmMain
 
     Private Sub btnduoTutor1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        If Len(DuoTutorLibrary.Text) = 0 Then
+        If Len(lvwBatch.Text) = 0 Then
             MessageBox.Show("Can't auto login well. Sorry.", "Dev:", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
         ' The server check runs only when no server name was typed. A failed check aborts.
-        If txtDuoTutorServerName.Text = Nothing AndAlso Not CheckServer() Then Exit Sub
-        Dim duotutor As Boolean = CheckPropertyAndSet(txtDuoTutorServerName.Text)
+        If txtSavePath.Text = Nothing AndAlso Not OpenDirBrowser() Then Exit Sub
+        Dim duotutor As Boolean = DirExists(txtSavePath.Text)
 
         ' The button caption holds the login state, so these strings must match the captions set
         ' below exactly.
-        If btnduoTutor1.Text = "Log out" Then
-            IsRunning = False
-            btnduoTutor1.Text = "Log in"
-            AddLog("Logged out.", Color.Black, False)
+        If cmdBatchMode.Text = "Log out" Then
+            BatchActive = False
+            cmdBatchMode.Text = "Log in"
+            WriteLog("Logged out.", Color.Black, False)
             Exit Sub
         End If
 
-        IsRunning = True
-        btnduoTutor1.Text = "Log out"
-        AddLog("Logged in.", Color.Black, False)
-        wbDuoTutor.Navigate(ServerUrl)
+        BatchActive = True
+        cmdBatchMode.Text = "Log out"
+        WriteLog("Logged in.", Color.Black, False)
         Application.DoEvents()
-        DuoTutorLibrary.NextCheck(Me)
-    End Sub
-
-    Private Sub tmr_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If wbDuoTutor.ReadyState = WebBrowserReadyState.Loaded Then
-            Dim goodtogo As Boolean = Check2PE(txtDuoTutorCDN)
-        End If
-    End Sub
-
-    Private Sub tmrNextCheck_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        StartCheck()
+        lvwBatch.NextCheck(Me)
     End Sub
 
     Private Sub mnuMostViewed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Text = "YouTube HD Transfer - Most Viewed"
-        AddLog("Loading most viewed videos...", Color.Black, False)
-        Jubarr.GetMostViewed()
+        WriteLog("Loading most viewed videos...", Color.Black, False)
+        lvwSearch.GetMostViewed()
     End Sub
 
     Private Sub cmbServerType_KeyDown(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.Enter Then
-            StartCheck()
+            StartSearch()
             ' Stops Enter from also reaching the combo box.
             e.SuppressKeyPress = True
         End If

@@ -15,7 +15,7 @@ Partial Public Class frmMain
 
         ' Trim turns an all-space entry into "", and VB treats "" as equal to Nothing, so a blank
         ' phrase is stopped here.
-        Dim strSearchPhrase As String = Trim(tsSearchString.Text)
+        Dim strSearchPhrase As String = Trim(txtSearch.Text)
 
         'check for some criteria
         If strSearchPhrase = Nothing Then
@@ -26,7 +26,7 @@ Partial Public Class frmMain
 
         ' Index 0 or -1 adds no filter. A Nothing string concatenates as "", so any mix of unset
         ' filters still builds a valid suffix.
-        Select Case cbLength.SelectedIndex
+        Select Case cboDuration.SelectedIndex
             Case 1
                 strResults = My.Resources.resResultsLengthShort
             Case 2
@@ -35,7 +35,7 @@ Partial Public Class frmMain
                 strResults = My.Resources.resResultsLengthLong
         End Select
 
-        Select Case cbDefinition.SelectedIndex
+        Select Case cboCategory.SelectedIndex
             Case 1
                 strResults = strResults & My.Resources.resDefStandard
             Case 2
@@ -44,14 +44,14 @@ Partial Public Class frmMain
                 strResults = strResults & My.Resources.resDefHD
         End Select
 
-        Select Case cbSource.SelectedIndex
+        Select Case cboUploadDate.SelectedIndex
             Case 1
                 strResults = strResults & My.Resources.resSourceHQ
             Case 2
                 strResults = strResults & My.Resources.resSourceStd
         End Select
 
-        Select Case cbOrder.SelectedIndex
+        Select Case cboSortBy.SelectedIndex
             Case 1
                 strResults = strResults & My.Resources.resRelevance
             Case 2
@@ -62,28 +62,28 @@ Partial Public Class frmMain
                 strResults = strResults & My.Resources.resRating
         End Select
 
-        If chkRestr2English.Checked Then
+        If chkCC.Checked Then
             strResults = strResults & My.Resources.resRestr2Engl
         End If
 
-        If chkRestrSafe.Checked Then
+        If chkHD.Checked Then
             strResults = strResults & My.Resources.resRestrSafe
         End If
 
         Me.Text = My.Resources.resSearching
 
-        PrintStatusText(My.Resources.resSearchingFor & strSearchPhrase, Color.Black, False)
+        WriteLog(My.Resources.resSearchingFor & strSearchPhrase, Color.Black, False)
 
         ' The suffix is appended in a fixed order: length, definition, source, sort order, then
         ' the two restrictions.
-        lvSearch.DoSearch(My.Resources.resSearchUrl & Replace(strSearchPhrase, My.Resources.resSearchSeparator, My.Resources.resSearchJoiner) & strResults)
+        lvwSearch.DoSearch(My.Resources.resSearchUrl & Replace(strSearchPhrase, My.Resources.resSearchSeparator, My.Resources.resSearchJoiner) & strResults)
 
         nResSearchSelected = True
 
         ' The untrimmed Text is compared, so phrases that differ only in surrounding spaces become
         ' separate history entries.
-        For nLastCheckedItem = 0 To tsSearchString.Items.Count - 1
-            If tsSearchString.Text = tsSearchString.Items.Item(CInt(nLastCheckedItem)) Then
+        For nLastCheckedItem = 0 To txtSearch.Items.Count - 1
+            If txtSearch.Text = txtSearch.Items.Item(CInt(nLastCheckedItem)) Then
                 nResSearchSelected = False
                 Exit For
             End If
@@ -91,11 +91,11 @@ Partial Public Class frmMain
 
         ' A phrase is added to the history only when no existing item matched it.
         If nResSearchSelected = True Then
-            tsSearchString.Items.Add(tsSearchString.Text)
+            txtSearch.Items.Add(txtSearch.Text)
         End If
 
         ' This must stay after the history check, which reads Text.
-        If My.Settings.ClearSearch = True Then tsSearchString.Text = Nothing
+        If My.Settings.ClearSearch = True Then txtSearch.Text = Nothing
 
     End Sub
 
@@ -111,42 +111,36 @@ Partial Public Class frmMain
             Case True
                 Me.Hide()
             Case False
-                ' Each control is placed from the bottom of tabMain so it follows a resize. For
-                ' example, a tabMain height of 500 and a label height of 13 give y = 500 - 13 - 38
+                ' Each control is placed from the bottom of TabControl so it follows a resize. For
+                ' example, a TabControl height of 500 and a label height of 13 give y = 500 - 13 - 38
                 ' = 449.
-                pntLocation = New Point(3, tabMain.Height - lbSavePath.Height - 38)
-                lbSavePath.Location = pntLocation
+                pntLocation = New Point(3, TabControl.Height - lblSavePath.Height - 38)
+                lblSavePath.Location = pntLocation
 
-                pntLocation = New Point(76, tabMain.Height - tbSavePath.Height - 34)
-                tbSavePath.Location = pntLocation
+                pntLocation = New Point(76, TabControl.Height - txtSavePath.Height - 34)
+                txtSavePath.Location = pntLocation
 
-                pntLocation = New Point(496, tabMain.Height - btnBrowse.Height - 32)
-                btnBrowse.Location = pntLocation
+                pntLocation = New Point(496, TabControl.Height - cmdBrowse.Height - 32)
+                cmdBrowse.Location = pntLocation
 
-                pntLocation = New Point(578, tabMain.Height - btnProcess.Height - 32)
-                btnProcess.Location = pntLocation
+                pntLocation = New Point(578, TabControl.Height - cmdOpen.Height - 32)
+                cmdOpen.Location = pntLocation
 
-                pntLocation = New Point(3, tabMain.Height - pnlSupply.Height - 14)
-                pnlSupply.Location = pntLocation
+                pntLocation = New Point(3, TabControl.Height - SearchPanel.Height - 63)
+                SearchPanel.Location = pntLocation
 
-                pntLocation = New Point(3, tabMain.Height - gbSearch.Height - 63)
-                gbSearch.Location = pntLocation
+                pntLocation = New Point(3, TabControl.Height - lblYouTubeURL.Height - 38)
+                lblYouTubeURL.Location = pntLocation
 
-                pntLocation = New Point(474, tabMain.Height - btnToggleSupply.Height - 82)
-                btnToggleSupply.Location = pntLocation
+                pntLocation = New Point(97, TabControl.Height - txtBatch.Height - 35)
+                txtBatch.Location = pntLocation
 
-                pntLocation = New Point(3, tabMain.Height - lbLink.Height - 38)
-                lbLink.Location = pntLocation
+                pntLocation = New Point(569, TabControl.Height - cmdLoadList.Height - 32)
+                cmdLoadList.Location = pntLocation
 
-                pntLocation = New Point(97, tabMain.Height - tbLink.Height - 35)
-                tbLink.Location = pntLocation
-
-                pntLocation = New Point(569, tabMain.Height - btnLink.Height - 32)
-                btnLink.Location = pntLocation
-
-                ' This link is positioned from the form height, not from tabMain.
+                ' This link is positioned from the form height, not from TabControl.
                 pntLocation = New Point(476, Me.Height - 51)
-                llinkGetDownloader.Location = pntLocation
+                lblHyperlink.Location = pntLocation
         End Select
     End Sub
 
@@ -160,41 +154,41 @@ Partial Public Class frmMain
     Private Sub lvResults_MouseDoubleClick(ByVal sender As Object, ByVal e As MouseEventArgs)
 
         ' Double clicks are ignored while a search is running.
-        If blnSearching = True Then Exit Sub
+        If IsLoadingRelated = True Then Exit Sub
 
         ' The item is found from the cursor position at the time of handling.
-        Dim pntLvClick As Point = lvResults.PointToClient(Cursor.Position)
+        Dim pntLvClick As Point = lvwSuggestions.PointToClient(Cursor.Position)
         If Not IsNothing(pntLvClick) Then
-            Dim lvItem As ListViewItem = lvResults.GetItemAt(pntLvClick.X, pntLvClick.Y)
+            Dim lvItem As ListViewItem = lvwSuggestions.GetItemAt(pntLvClick.X, pntLvClick.Y)
             If Not IsNothing(lvItem) Then
-                tbUrl.Text = CStr(lvItem.Tag)
-                tabMain.SelectedTab = tpDetails
+                txtYouTube.Text = CStr(lvItem.Tag)
+                TabControl.SelectedTab = TYouTube
             End If
         End If
     End Sub
 
     Private Sub lvSearch_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim pntLvClick As Point = lvSearch.PointToClient(Cursor.Position)
+        Dim pntLvClick As Point = lvwSearch.PointToClient(Cursor.Position)
         If Not IsNothing(pntLvClick) Then
-            Dim lvItem As ListViewItem = lvSearch.GetItemAt(pntLvClick.X, pntLvClick.Y)
+            Dim lvItem As ListViewItem = lvwSearch.GetItemAt(pntLvClick.X, pntLvClick.Y)
             If Not IsNothing(lvItem) Then
-                tbUrl.Text = CStr(lvItem.Tag)
-                tabMain.SelectedTab = tpDetails
-                axFlashPlayer.Focus()
+                txtYouTube.Text = CStr(lvItem.Tag)
+                TabControl.SelectedTab = TYouTube
+                SF.Focus()
             End If
         End If
     End Sub
 
     Private Sub lvFavorites_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim pntLvClick As Point = lvFavorites.PointToClient(Cursor.Position)
+        Dim pntLvClick As Point = lvwHistory.PointToClient(Cursor.Position)
         If Not IsNothing(pntLvClick) Then
-            Dim lvItem As ListViewItem = lvFavorites.GetItemAt(pntLvClick.X, pntLvClick.Y)
+            Dim lvItem As ListViewItem = lvwHistory.GetItemAt(pntLvClick.X, pntLvClick.Y)
             If Not IsNothing(lvItem) Then
-                tbUrl.Text = CStr(lvItem.Tag)
-                tabMain.SelectedTab = tpDetails
-                axFlashPlayer.Focus()
+                txtYouTube.Text = CStr(lvItem.Tag)
+                TabControl.SelectedTab = TYouTube
+                SF.Focus()
             End If
         End If
     End Sub
@@ -229,14 +223,14 @@ Partial Public Class frmMain
                     pstrSelPath = pstrSelPath & "\"
                 End If
 
-                tbSavePath.Text = pstrSelPath
+                txtSavePath.Text = pstrSelPath
                 ' The setting changes only for an existing folder. Cancel or a missing folder
                 ' leaves it untouched.
                 My.Settings.SavePath = pstrSelPath
                 Dim drvSavePath As DriveInfo = New DriveInfo(pstrSelPath)
 
                 ' AvailableFreeSpace is measured for the whole drive, not for the folder.
-                lbDirFreeSpc.Text = My.Resources.resDirFreeSpc & GetStringBySize(drvSavePath.AvailableFreeSpace)
+                StatusDiskSize.Text = My.Resources.resDirFreeSpc & FormatSize(drvSavePath.AvailableFreeSpace)
 
                 Return True
             Else
@@ -259,17 +253,17 @@ Partial Public Class frmMain
     Private Sub btnProcess_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         ' The save folder is passed as the argument to the program named in resDirProcess.
-        Process.Start(My.Resources.resDirProcess, tbSavePath.Text)
+        Process.Start(My.Resources.resDirProcess, txtSavePath.Text)
 
     End Sub
 
     Private Sub btnProcessYT_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim strUrl As String = tbUrl.Text
+        Dim strUrl As String = txtYouTube.Text
         ' "And" evaluates both sides. The video is opened only when a thumbnail is loaded and the
         ' URL carries the expected prefix.
-        If Not (pbThumbnail.Image Is Nothing) And strUrl.StartsWith(My.Resources.resUrlPrefix) Then
-            Process.Start(tbUrl.Text)
+        If Not (picVideo.Image Is Nothing) And strUrl.StartsWith(My.Resources.resUrlPrefix) Then
+            Process.Start(txtYouTube.Text)
         End If
 
     End Sub

@@ -12,11 +12,11 @@ Partial Public Class frmMain
 
         'Look for a duplicate in the listview
         Dim bDupFound As Boolean = False
-        If lstCompletedDownloads.Items.Count > 0 Then
-            For i As Integer = 0 To lstCompletedDownloads.Items.Count - 1
+        If lvwHistory.Items.Count > 0 Then
+            For i As Integer = 0 To lvwHistory.Items.Count - 1
 
                 'Look at each item in the listview, no nested loop needed.
-                If lstCompletedDownloads.Items(i).Tag = txtYouTubeURL.Text Then
+                If lvwHistory.Items(i).Tag = txtYouTube.Text Then
                     'Dup found
                     bDupFound = True
                     Exit For 'No reason to look any further
@@ -32,26 +32,26 @@ Partial Public Class frmMain
             ShowNotification(My.Resources.DL_COMPLETE_NODUP, My.Resources.NotificationImage, False)
             ' The thumbnail is added to ThumbnailList before the item is inserted, because the
             ' item uses the last image index, Count - 1.
-            AddHistoryEntry(_YouTubeVid.Title, CStr(Now), txtYouTubeURL.Text, picThumbnail.Image)
+            AddHistoryEntry(CurrentVideo.Title, CStr(Now), txtYouTube.Text, picVideo.Image)
 
             'Add the thumbnail to the image list
-            ThumbnailList.Images.Add(picThumbnail.Image)
+            ThumbnailImages.Images.Add(picVideo.Image)
 
             'Set up the listview item
-            Dim Lvi As ListViewItem = lstCompletedDownloads.Items.Insert(0, "", ThumbnailList.Images.Count - 1)
+            Dim Lvi As ListViewItem = lvwHistory.Items.Insert(0, "", ThumbnailImages.Images.Count - 1)
             'Set the label
-            Dim titleItem As ListViewItem.ListViewSubItem = Lvi.SubItems.Add(_YouTubeVid.Title)
+            Dim titleItem As ListViewItem.ListViewSubItem = Lvi.SubItems.Add(CurrentVideo.Title)
             'Set the date
             Dim dateItem As ListViewItem.ListViewSubItem = Lvi.SubItems.Add(CStr(Now))
             'Set the RetrieveUrl too
-            Lvi.Tag = txtYouTubeURL.Text
+            Lvi.Tag = txtYouTube.Text
             Lvi.UseItemStyleForSubItems = True
 
             'Keep no more than fifty items in the list
-            If lstCompletedDownloads.Items.Count >= 51 Then
+            If lvwHistory.Items.Count >= 51 Then
                 ' New items are inserted at index 0, so dropping the last item removes the oldest
                 ' one. Once a 51st item arrives the list goes back to 50.
-                lstCompletedDownloads.Items.RemoveAt(lstCompletedDownloads.Items.Count - 1)
+                lvwHistory.Items.RemoveAt(lvwHistory.Items.Count - 1)
             End If
 
             'Save the result in user settings
@@ -59,7 +59,7 @@ Partial Public Class frmMain
 
                 'Save the History
                 ' [date] [sep] [le Label] [sep] [url for retrieval]
-                Dim saveString() As String = {CStr(Now), Space(6), _YouTubeVid.Title, Space(6), txtYouTubeURL.Text}
+                Dim saveString() As String = {CStr(Now), Space(6), CurrentVideo.Title, Space(6), txtYouTube.Text}
 
                 ' For example, the line reads: date, six spaces, title, six spaces, URL.
                 writeHist(String.Concat(saveString))
@@ -73,19 +73,14 @@ Partial Public Class frmMain
     Private Sub lstDownloadLinks_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
         Dim sYouTubeID As String
-        sYouTubeID = txtYouTubeURL.Text
+        sYouTubeID = txtYouTube.Text
 
         ' The placeholder is shown only when no thumbnail is loaded and the URL does not start
-        ' with formatPrefix.
-        If picThumbnail.Image Is Nothing And Not sYouTubeID.StartsWith(formatPrefix) Then
+        ' with My.Resources.resUrlPrefix.
+        If picVideo.Image Is Nothing And Not sYouTubeID.StartsWith(My.Resources.resUrlPrefix) Then
             Me.ShowPreview(My.Resources.NoPreview)
         End If
 
-    End Sub
-
-    Private Sub cmbClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        'resets everything to a default state.
-        resetToDefaults()
     End Sub
 
     Private Sub cmdRefreshLinkList_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -146,15 +141,15 @@ Partial Public Class frmMain
 
                 Do While Not backupFileParser.EndOfData
                     ' Each line must be at least 42 characters and start with the 31-character
-                    ' formatPrefix. The length test runs first, so Substring never sees a short
+                    ' My.Resources.resUrlPrefix. The length test runs first, so Substring never sees a short
                     ' line. Links are keyed by their own text, so ContainsKey skips exact
                     ' duplicates in the file and in the list.
                     Dim singleLine As String = backupFileParser.ReadLine
 
                     'Only add valid links that are not in the list yet
-                    If singleLine.Length >= 42 AndAlso singleLine.Substring(0, 31) = formatPrefix AndAlso Not lstDownloadLinks.Items.ContainsKey(singleLine) Then
+                    If singleLine.Length >= 42 AndAlso singleLine.Substring(0, 31) = My.Resources.resUrlPrefix AndAlso Not lvwBatch.Items.ContainsKey(singleLine) Then
 
-                        Dim lvi As ListViewItem = lstDownloadLinks.Items.Add(singleLine, singleLine, 0)
+                        Dim lvi As ListViewItem = lvwBatch.Items.Add(singleLine, singleLine, 0)
 
                         linksAdded += 1
 
@@ -173,7 +168,7 @@ Partial Public Class frmMain
             ShowNotification(String.Format(My.Resources.ImportDownloads, linksAdded), My.Resources.NotificationImage, False)
 
             'Save the download list
-            SaveDownloadList(lstDownloadLinks)
+            SaveDownloadList(lvwBatch)
 
         End If
 
@@ -181,23 +176,23 @@ Partial Public Class frmMain
 
     Private Sub btnAddLink_Click(ByVal sender As Object, ByVal e As EventArgs)
 
-        Dim sLink As String = Trim(txtAddLink.Text)
+        Dim sLink As String = Trim(txtBatch.Text)
 
         ' The same rule as the import applies. Input that fails it is left in the textbox and
         ' nothing is shown.
-        If sLink.Length >= 42 AndAlso sLink.Substring(0, 31) = formatPrefix Then
+        If sLink.Length >= 42 AndAlso sLink.Substring(0, 31) = My.Resources.resUrlPrefix Then
 
             ' Either way the textbox is cleared, but only a new link is added and saved.
-            If Not lstDownloadLinks.Items.ContainsKey(sLink) Then
+            If Not lvwBatch.Items.ContainsKey(sLink) Then
 
-                txtAddLink.Text = String.Empty
-                Dim lvi As ListViewItem = lstDownloadLinks.Items.Add(sLink, sLink, 0)
-                SaveDownloadList(lstDownloadLinks)
+                txtBatch.Text = String.Empty
+                Dim lvi As ListViewItem = lvwBatch.Items.Add(sLink, sLink, 0)
+                SaveDownloadList(lvwBatch)
 
             Else
 
                 'Notify the user
-                txtAddLink.Text = String.Empty
+                txtBatch.Text = String.Empty
                 Dim result As DialogResult = MessageBox.Show("This link is already in the download list.", "Error.", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 
             End If
@@ -208,26 +203,26 @@ Partial Public Class frmMain
 
     Private Sub DeleteCompletedToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
-        lstDownloadLinks.BeginUpdate()
+        lvwBatch.BeginUpdate()
 
         ' Walk backwards so removing an item does not shift the indexes still to be visited.
-        For i As Integer = lstDownloadLinks.Items.Count - 1 To 0 Step -1
+        For i As Integer = lvwBatch.Items.Count - 1 To 0 Step -1
 
-            If lstDownloadLinks.Items(i).Checked Then
+            If lvwBatch.Items(i).Checked Then
 
                 'Delete the entry from the Grid
-                lstDownloadLinks.Items.RemoveAt(i)
+                lvwBatch.Items.RemoveAt(i)
 
             End If
 
         Next
 
-        lstDownloadLinks.EndUpdate()
+        lvwBatch.EndUpdate()
 
         ' An empty list deletes the saved file instead of writing an empty one.
-        If lstDownloadLinks.Items.Count > 0 Then
+        If lvwBatch.Items.Count > 0 Then
 
-            SaveDownloadList(lstDownloadLinks)
+            SaveDownloadList(lvwBatch)
 
         ElseIf File.Exists(Path.Combine(AppDataFolder, "DownloadList.txt")) Then
 
@@ -242,7 +237,7 @@ Partial Public Class frmMain
         ' Nothing is cleared or deleted unless the user answers Yes.
         If MessageBox.Show("Delete all links from the download list?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
-            lstDownloadLinks.Items.Clear()
+            lvwBatch.Items.Clear()
 
             If File.Exists(Path.Combine(AppDataFolder, "DownloadList.txt")) Then
 

@@ -108,7 +108,7 @@ Public NotInheritable Class frmSettings
         My.Settings.ClearSearch = chkClearSearch.Checked
         My.Settings.NoExitBox = chkNoExitBox.Checked
         My.Settings.UpdateRealTime = CInt(chkUpdateRealTime.Checked)
-        updaterealtimevalue = My.Settings.UpdateRealTime
+        UpdateRealTime = My.Settings.UpdateRealTime
 
         ' The first checked option wins; if none is checked, FileName is left unchanged.
         Select Case True
