@@ -31,4 +31,40 @@ Friend Module Ui
         Loop
         Return True
     End Function
+
+    ''' <summary>
+    ''' Calls Handler for each modal dialog (a MessageBox or a form shown with ShowDialog) that opens
+    ''' on this thread from now on; the handler answers it, e.g. by setting its DialogResult.
+    ''' </summary>
+    Public Sub OnDialog(ByVal Handler As Action(Of Form))
+        Dim Watcher As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler Watcher.Tick, Sub()
+                                     For Each Open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                         If Open.Modal AndAlso Open.Visible AndAlso Open.DialogResult = DialogResult.None Then Handler(Open)
+                                     Next
+                                 End Sub
+        Watcher.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Answers every modal dialog with Answer and collects what each one said (title and text).
+    ''' </summary>
+    Public Function AnswerDialogs(ByVal Answer As DialogResult) As List(Of String)
+        Dim Seen As New List(Of String)
+        OnDialog(Sub(Dialog)
+                     Seen.Add(Dialog.Text & vbLf & DialogText(Dialog))
+                     Dialog.DialogResult = Answer
+                 End Sub)
+        Return Seen
+    End Function
+
+    ''' <summary>
+    ''' The message of a MessageBox (held in a field of Mono's message box form), or the texts of a
+    ''' dialog's labels.
+    ''' </summary>
+    Public Function DialogText(ByVal Dialog As Form) As String
+        Dim Field As Reflection.FieldInfo = Dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If Field IsNot Nothing Then Return CStr(Field.GetValue(Dialog))
+        Return String.Join(vbLf, Dialog.Controls.OfType(Of Label)().Select(Function(Item) Item.Text))
+    End Function
 End Module
