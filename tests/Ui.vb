@@ -1,21 +1,46 @@
 ''' <summary>
-''' Runs a test's steps on a thread of its own, as the program's UI thread: the main form's default
-''' instance and its event posting belong to that thread, so each test starts a fresh program.
+''' Runs the tests' steps on one thread of their own, the program's UI thread (events of web requests
+''' are posted back to it). Each test's main form is disposed afterwards, so the next test gets a
+''' fresh default instance of it.
 ''' </summary>
 Friend Module Ui
+    Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly Watchers As New List(Of Windows.Forms.Timer)
+    Private Worker As Thread
+
     Public Sub Run(ByVal Steps As Action)
+        SyncLock Work
+            If Worker Is Nothing Then
+                Worker = New Thread(Sub()
+                                        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                                        For Each Item As Action In Work.GetConsumingEnumerable()
+                                            Item()
+                                        Next
+                                    End Sub)
+                Worker.IsBackground = True
+                Worker.SetApartmentState(ApartmentState.STA)
+                Worker.Start()
+            End If
+        End SyncLock
         Dim Failure As Exception = Nothing
-        Dim Worker As New Thread(Sub()
-                                     SynchronizationContext.SetSynchronizationContext(Nothing)
-                                     Try
-                                         Steps()
-                                     Catch ex As Exception
-                                         Failure = ex
-                                     End Try
-                                 End Sub)
-        Worker.SetApartmentState(ApartmentState.STA)
-        Worker.Start()
-        Worker.Join()
+        Dim Done As New ManualResetEventSlim()
+        Work.Add(Sub()
+                     Try
+                         Steps()
+                     Catch ex As Exception
+                         Failure = ex
+                     Finally
+                         For Each Watcher As Windows.Forms.Timer In Watchers
+                             Watcher.Dispose()
+                         Next
+                         Watchers.Clear()
+                         For Each Open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                             Open.Dispose()
+                         Next
+                         Done.Set()
+                     End Try
+                 End Sub)
+        Done.Wait()
         If Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
     End Sub
 
@@ -34,7 +59,7 @@ Friend Module Ui
 
     ''' <summary>
     ''' Calls Handler for each modal dialog (a MessageBox or a form shown with ShowDialog) that opens
-    ''' on this thread from now on; the handler answers it, e.g. by setting its DialogResult.
+    ''' during this test; the handler answers it, e.g. by setting its DialogResult.
     ''' </summary>
     Public Sub OnDialog(ByVal Handler As Action(Of Form))
         Dim Watcher As New Windows.Forms.Timer With {.Interval = 50}
@@ -43,6 +68,7 @@ Friend Module Ui
                                          If Open.Modal AndAlso Open.Visible AndAlso Open.DialogResult = DialogResult.None Then Handler(Open)
                                      Next
                                  End Sub
+        Watchers.Add(Watcher)
         Watcher.Start()
     End Sub
 

@@ -220,6 +220,8 @@ Public NotInheritable Class ListviewSuggestions
 
             lvItm.SubItems.Add(CStr(Me.m_UrlKeysCollection.Item(strKey)))
 
+            lvItm.Tag = lvItm.SubItems(1).Text
+
             If Me.m_ImageList.Images.Count = Me.m_KeysCollection.Count Then
 
                 modContentGrabber.IsLoadingRelated = False
@@ -254,7 +256,7 @@ Public NotInheritable Class ListviewSuggestions
 
             End If
 
-            Return strResult
+            Return strBase & strResult
 
         Catch e As Exception
 

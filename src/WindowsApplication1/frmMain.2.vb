@@ -35,10 +35,10 @@ Partial Public Class frmMain
 
         WriteLog("", Color.Black, False)
 
-        If PageSource.Contains("") Then
+        If PageSource.Contains("inappropriate for some users") Then
             WriteLog("", Color.Orange, False)
 
-            If MessageBox.Show("", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            If MessageBox.Show(LoginRequiredMessage, AppName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 ' Let the form repaint the title and status before the WinInet fetch, which blocks
                 ' the UI thread until the page returns.
                 Application.DoEvents()
@@ -52,7 +52,7 @@ Partial Public Class frmMain
                 Me.Text = ""
 
                 ' A page under 1000 characters is treated as a failed fetch.
-                If PageSource.Length < 1000 Or PageSource.Contains("") Then
+                If PageSource.Length < 1000 Or PageSource.Contains("inappropriate for some users") Then
                     MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     WriteLog("", Color.Red, False)
                     Me.Text = ""

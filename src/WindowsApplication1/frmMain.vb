@@ -181,6 +181,7 @@ Partial Public NotInheritable Class frmMain
         AddHandler Me.FormClosing, AddressOf frmMain_FormClosing
         AddHandler Me.Resize, AddressOf Form1_Resize
         AddHandler NotifyIcon.MouseDoubleClick, AddressOf Form1_MouseDoubleClick
+        AddHandler txtYouTube.TextChanged, AddressOf GetShowData
         AddHandler cmdClipboard.Click, AddressOf mnuPasteUrl_Click
         AddHandler cmdDownload.Click, AddressOf btnWatch_Click
         AddHandler cmdPreview.Click, AddressOf mnuPreviewVideo_Click
@@ -207,6 +208,23 @@ Partial Public NotInheritable Class frmMain
         AddHandler AboutYouTubeHDTransferToolStripMenuItem.Click, AddressOf HelpAboutToolStripMenuItem_Click
         AddHandler VisitOnlineHelpPageToolStripMenuItem.Click, AddressOf HelpWebsiteToolStripMenuItem_Click
         AddHandler lblHyperlink.LinkClicked, AddressOf LinkLabel1_LinkClicked
+    End Sub
+
+    ''' <summary>
+    ''' Fetches the watch page once txtYouTube holds a watch address (the 31-character prefix and at
+    ''' least 11 more); GetShowDataCompleted reads it.
+    ''' </summary>
+    Private Sub GetShowData(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Url As String = Trim(txtYouTube.Text)
+        If Len(Url) < 42 OrElse Not Url.StartsWith(My.Resources.resUrlPrefix) Then Exit Sub
+
+        cmdDownload.Enabled = False
+        WebClient = New System.Net.WebClient()
+        WebClient.Proxy = CreateProxy()
+        WebClient.Encoding = System.Text.Encoding.UTF8
+        AddHandler WebClient.DownloadStringCompleted, AddressOf GetShowDataCompleted
+        WriteLog("Fetching " & Url, Color.Black, False)
+        WebClient.DownloadStringAsync(New Uri(Url))
     End Sub
 
     ''' <summary>
