@@ -62,10 +62,25 @@ Friend Module Ui
     ''' during this test; the handler answers it, e.g. by setting its DialogResult.
     ''' </summary>
     Public Sub OnDialog(ByVal Handler As Action(Of Form))
+        Dim Sightings As New Dictionary(Of Form, Integer)
         Dim Watcher As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler Watcher.Tick, Sub()
-                                     For Each Open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                         If Open.Modal AndAlso Open.Visible AndAlso Open.DialogResult = DialogResult.None Then Handler(Open)
+                                     Dim Open() As Form = Application.OpenForms.Cast(Of Form)().Where(Function(Item) Item.Modal AndAlso Item.Visible).ToArray()
+                                     For Each Gone As Form In Sightings.Keys.Except(Open).ToArray()
+                                         Sightings.Remove(Gone)
+                                     Next
+                                     For Each Dialog As Form In Open
+                                         ' A dialog is answered once while it shows; Mono keeps a reused dialog's
+                                         ' last result, so that is cleared first, and a dialog whose answer did not
+                                         ' end its modal loop is closed with it.
+                                         If Not Sightings.ContainsKey(Dialog) Then
+                                             Sightings(Dialog) = 1
+                                             AddHandler Dialog.VisibleChanged, Sub() Sightings.Remove(Dialog)
+                                             If Dialog.DialogResult <> DialogResult.None Then Dialog.DialogResult = DialogResult.None
+                                             Handler(Dialog)
+                                         ElseIf Dialog.DialogResult <> DialogResult.None Then
+                                             Dialog.Close()
+                                         End If
                                      Next
                                  End Sub
         Watchers.Add(Watcher)

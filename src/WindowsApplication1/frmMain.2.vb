@@ -185,7 +185,7 @@ Partial Public Class frmMain
                 ' Answering No cancels the close and skips saving state.
                 For X As Integer = CloseMe To lvwDownloads.Items.Count - 1
                     Select Case lvwDownloads.Items(X).ImageKey
-                        Case ""
+                        Case "Start"
                             If MessageBox.Show("Active downloads are present, do you wish to exit?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                                 e.Cancel = True
                                 Exit Sub
@@ -193,7 +193,7 @@ Partial Public Class frmMain
                                 e.Cancel = False
                                 Exit For
                             End If
-                        Case ""
+                        Case "Stop"
                             If MessageBox.Show("The downloader is still active, do you wish to exit?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                                 e.Cancel = True
                                 Exit Sub

@@ -922,6 +922,7 @@ Partial Public NotInheritable Class frmMain
         'lvwSearch
         '
         Me.lvwSearch.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.lvwSearch.FullRowSelect = True
         Me.lvwSearch.Location = New System.Drawing.Point(3, 3)
         Me.lvwSearch.Size = New System.Drawing.Size(786, 338)
         Me.lvwSearch.Name = "lvwSearch"
@@ -1242,6 +1243,7 @@ Partial Public NotInheritable Class frmMain
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub
+
 
 
 

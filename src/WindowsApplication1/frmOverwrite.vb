@@ -39,8 +39,8 @@ Public NotInheritable Class frmOverwrite
         Me.Text = AppName
     End Sub
 
-    Private Sub frmOverwrite_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
-        OverwriteChoice = 0
+    Private Sub frmOverwrite_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then OverwriteChoice = 0
     End Sub
 
     Private Sub cmdChoice_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click, cmdReplace.Click, cmdQueue.Click
