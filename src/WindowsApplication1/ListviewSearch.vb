@@ -76,9 +76,7 @@ Namespace WindowsApplication1
 
                 ' Proxy Support
                 If My.Settings.EnableProxy Then
-                    ' The proxy URI is ProxyAddress followed directly by ProxyPort, so the stored
-                    ' address must supply any separator.
-                    Dim PROXY As New WebProxy(My.Settings.ProxyAddress & "" & My.Settings.ProxyPort)
+                    Dim PROXY As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
                     If My.Settings.ProxyRequiresLogin Then
                         PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
                     End If
@@ -120,7 +118,7 @@ Namespace WindowsApplication1
 
             ' Proxy Support
             If My.Settings.EnableProxy Then
-                Dim PROXY As New WebProxy(My.Settings.ProxyAddress & "" & My.Settings.ProxyPort)
+                Dim PROXY As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
                 If My.Settings.ProxyRequiresLogin Then
                     PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
                 End If
@@ -174,7 +172,7 @@ Namespace WindowsApplication1
                     strSearch = strContent.Substring(strLoopToken, i - strLoopToken)
 
                     ' Just a sanity check.
-                    If strSearch.Contains("<div class=mvi>") = True Then
+                    If strSearch.Contains("<div class=mvi>") = False Then
                         Continue Do
                     End If
 
@@ -241,6 +239,7 @@ Namespace WindowsApplication1
 
                     Dim client2 As WebClient = New WebClient()
                     AddHandler client2.DownloadDataCompleted, AddressOf client_DownloadDataCompleted
+                    client2.Proxy = CreateProxy()
 
                     ' The key travels as UserState so the completion handler can find this entry's
                     ' description and link.
@@ -299,7 +298,9 @@ Namespace WindowsApplication1
                 imageListLarge.Images.Add(strKey, img)
 
                 ' Add the item to the listview
-                Dim lvwItem As ListViewItem = Me.Items.Add("", imageListLarge.Images.Count - 1)
+                ' Thumbnails arrive in any order, so the item goes before those of higher keys.
+                Dim lvwItem As ListViewItem = Me.Items.Insert(Me.Items.Cast(Of ListViewItem)().Count(Function(o) CInt(o.Name) < CInt(strKey)), "", imageListLarge.Images.Count - 1)
+                lvwItem.Name = strKey
                 lvwItem.SubItems.Add(colComments(strKey))
 
                 ' Store the link with the item
@@ -363,12 +364,12 @@ Namespace WindowsApplication1
 
         Private Function GetTitle(ByVal strText As String) As String
             Dim strReturn As String
-            Dim strContent As String = "<a href=""/watch?v="
+            Dim strContent As String = "<img src="""
             Dim strContentEnd As String = """>"
             Dim strLoopCounter As Integer = 0
 
             Try
-                strReturn = "<a href=""/watch?v=" & GetSplitString(strText, strContent, strContentEnd, strLoopCounter)
+                strReturn = GetSplitString(strText, strContent, strContentEnd, strLoopCounter)
 
                 If strReturn = String.Empty Then
                     WriteLog("", Color.Red, False)

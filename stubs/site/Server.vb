@@ -86,9 +86,11 @@ Public Class Server
         Return Encoding.UTF8.GetBytes(s)
     End Function
 
+    ' Proxy-Connection too: Mono reads that header on a proxied connection and would otherwise send
+    ' its next request down this socket after it is closed.
     Private Shared Sub Send(st As Stream, status As String, type As String, body As Byte(), Optional extra As String = Nothing, Optional slow As Boolean = False)
         Dim h = Bytes("HTTP/1.1 " & status & vbCrLf & "Content-Type: " & type & vbCrLf & "Content-Length: " & body.Length & vbCrLf &
-                      If(extra Is Nothing, "", extra & vbCrLf) & "Connection: close" & vbCrLf & vbCrLf)
+                      If(extra Is Nothing, "", extra & vbCrLf) & "Proxy-Connection: close" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
         st.Write(h, 0, h.Length)
         For pos = 0 To body.Length - 1 Step 16384
             st.Write(body, pos, Math.Min(16384, body.Length - pos))
