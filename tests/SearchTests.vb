@@ -2,42 +2,13 @@ Public Class SearchTests
     Private Const Watch As String = "http://www.youtube.com/watch?v="
 
     ''' <summary>
-    ''' Starts the site stand-in, points the program's proxy setting at it and shows the main window
-    ''' on its Search tab.
+    ''' Shows the main window on its Search tab, with the proxy setting pointing at the stand-in.
     ''' </summary>
     Private Function ShowSearch(ByVal Site As SiteStub.Server) As frmMain
-        My.Settings.EnableProxy = True
-        My.Settings.ProxyAddress = "127.0.0.1"
-        My.Settings.ProxyPort = Site.Port.ToString()
-        My.Settings.ProxyRequiresLogin = False
-        My.Settings.Save()
-        Dim Main As frmMain = My.Forms.frmMain
-        Main.Show()
+        Dim Main As frmMain = Program.Start(Site)
         Main.TabControl.SelectedTab = Main.TSearch
-        SynchronizationContext.SetSynchronizationContext(New FormContext(Main))
         Return Main
     End Function
-
-    ''' <summary>
-    ''' Mono's WinForms context posts to the thread that made the process's first control, which is
-    ''' an earlier test's thread; this one posts the program's async replies to this test's window.
-    ''' </summary>
-    Private Class FormContext
-        Inherits SynchronizationContext
-        Private ReadOnly Target As Control
-
-        Public Sub New(ByVal Target As Control)
-            Me.Target = Target
-        End Sub
-
-        Public Overrides Sub Post(ByVal Callback As SendOrPostCallback, ByVal State As Object)
-            Target.BeginInvoke(Callback, State)
-        End Sub
-
-        Public Overrides Function CreateCopy() As SynchronizationContext
-            Return Me
-        End Function
-    End Class
 
     ''' <summary>
     ''' The listed results in list order, each as its link followed by its description.
@@ -80,7 +51,6 @@ Public Class SearchTests
                    Assert.True(Ui.WaitFor(Function() Main.lvwSearch.Items.Count = 4))
                    Assert.Equal({"guitar"}, Main.txtSearch.Items.Cast(Of String)().ToArray())
                    Assert.Equal("", Main.txtSearch.Text)
-                   Main.Close()
                End Sub)
         Site.Stop()
     End Sub
@@ -99,8 +69,7 @@ Public Class SearchTests
                    Main.txtSearch.Text = "   "
                    Main.cmdSearch.PerformClick()
                    Assert.Equal("YouTube HD Transfer" & vbLf & "Please enter a search phrase.", Seen(1))
-                   Assert.Equal(2, Site.Requests.Count)
-                   Main.Close()
+                   Assert.Equal(2, Site.Requests.Where(Function(Line) Line.Contains("/results?")).Count())
                End Sub)
         Site.Stop()
     End Sub
@@ -115,7 +84,6 @@ Public Class SearchTests
                    Assert.Equal({Result("catPiano_x9", "Cat plays the piano", 2310554), Result("gtrLesson01", "Beginner guitar lesson", 154320),
                                  Result("gtrSoloLive", "Live guitar solo at the club", 98211), Result("drumCover-7", "Drum cover of a rock classic", 45102)}, Listed(Main))
                    Assert.Contains("GET http://www.youtube.com/most_viewed?o=U HTTP/1.1", Site.Requests)
-                   Main.Close()
                End Sub)
         Site.Stop()
     End Sub
@@ -133,7 +101,6 @@ Public Class SearchTests
                    DoubleClick.Invoke(Main.lvwSearch, {EventArgs.Empty})
                    Assert.Equal(Watch & "gtrLesson01", Main.txtYouTube.Text)
                    Assert.Same(Main.TYouTube, Main.TabControl.SelectedTab)
-                   Main.Close()
                End Sub)
         Site.Stop()
     End Sub
