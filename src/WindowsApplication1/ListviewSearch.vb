@@ -76,9 +76,7 @@ Namespace WindowsApplication1
 
                 ' Proxy Support
                 If My.Settings.EnableProxy Then
-                    ' The proxy URI is ProxyAddress followed directly by ProxyPort, so the stored
-                    ' address must supply any separator.
-                    Dim PROXY As New WebProxy(My.Settings.ProxyAddress & "" & My.Settings.ProxyPort)
+                    Dim PROXY As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
                     If My.Settings.ProxyRequiresLogin Then
                         PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
                     End If
@@ -120,7 +118,7 @@ Namespace WindowsApplication1
 
             ' Proxy Support
             If My.Settings.EnableProxy Then
-                Dim PROXY As New WebProxy(My.Settings.ProxyAddress & "" & My.Settings.ProxyPort)
+                Dim PROXY As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
                 If My.Settings.ProxyRequiresLogin Then
                     PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
                 End If
@@ -241,6 +239,7 @@ Namespace WindowsApplication1
 
                     Dim client2 As WebClient = New WebClient()
                     AddHandler client2.DownloadDataCompleted, AddressOf client_DownloadDataCompleted
+                    If My.Settings.EnableProxy Then client2.Proxy = CreateProxy()
 
                     ' The key travels as UserState so the completion handler can find this entry's
                     ' description and link.
