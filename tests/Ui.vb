@@ -7,6 +7,7 @@ Friend Module Ui
         Dim Failure As Exception = Nothing
         Dim Worker As New Thread(Sub()
                                      SynchronizationContext.SetSynchronizationContext(Nothing)
+                                     OwnPostingControl()
                                      Try
                                          Steps()
                                      Catch ex As Exception
@@ -17,6 +18,21 @@ Friend Module Ui
         Worker.Start()
         Worker.Join()
         If Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' Mono's WindowsFormsSynchronizationContext posts through one shared control, made on the first
+    ''' thread that used it; a later test thread would post completions (e.g. of WebClient requests)
+    ''' to that finished thread, where they never run. This gives the control to the current thread.
+    ''' </summary>
+    Private Sub OwnPostingControl()
+        Dim Context As Type = GetType(WindowsFormsSynchronizationContext)
+        Dim Field As Reflection.FieldInfo = Context.GetField("invoke_control", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        If Field Is Nothing Then Exit Sub
+        Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(Context.TypeHandle)
+        Dim Poster As New Control()
+        Poster.CreateControl()
+        Field.SetValue(Nothing, Poster)
     End Sub
 
     ''' <summary>
