@@ -32,13 +32,13 @@ Partial Public NotInheritable Class frmMain
                         ' of its first occurrence. This also moves the user's selection.
                         RTBLog.SelectionStart = RTBLog.Find(line.Trim)
                         RTBLog.SelectionLength = line.Trim.Length
-                        ' Only lines shown in blue are collected as titles.
-                        If RTBLog.SelectionColor = Color.Blue Then
+                        ' Only lines shown in red are collected as error lines.
+                        If RTBLog.SelectionColor = Color.Red Then
                             s = s & line.Trim & vbCrLf
                         End If
                     End If
                 Next
-                ' s stays Nothing when no blue line was found, leaving the clipboard unchanged.
+                ' s stays Nothing when no red line was found, leaving the clipboard unchanged.
                 If s <> Nothing Then
                     ' Drops the trailing vbCrLf (2 characters), e.g. "a" & vbCrLf & "b" & vbCrLf
                     ' becomes "a" & vbCrLf & "b".
@@ -63,7 +63,7 @@ Partial Public NotInheritable Class frmMain
                 fd.ShowDialog()
 
                 If fd.FileName = Nothing Then Exit Sub
-                Dim s As String = RTBLog.Text
+                Dim s As String = RTBLog.SelectedText
                 s = s.Replace(vbLf, Environment.NewLine)
                 File.WriteAllText(fd.FileName, s)
             Case "ErrorsRTBtoDisk"
@@ -80,13 +80,13 @@ Partial Public NotInheritable Class frmMain
                     If line.Trim <> "" Then
                         RTBLog.SelectionStart = RTBLog.Find(line.Trim)
                         RTBLog.SelectionLength = line.Trim.Length
-                        If RTBLog.SelectionColor = Color.Blue Then
+                        If RTBLog.SelectionColor = Color.Red Then
                             titles.Add(line.Trim)
                         End If
                     End If
                 Next
 
-                ' Writes one title per line. With no blue lines the file is created empty.
+                ' Writes one error line per line. With no red lines the file is created empty.
                 File.WriteAllLines(fd.FileName, titles.ToArray)
         End Select
     End Sub
