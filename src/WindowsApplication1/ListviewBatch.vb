@@ -22,6 +22,7 @@ Public NotInheritable Class ListviewBatch
         Images.Images.Add("BatchIdle", My.Resources._BatchIdle)
         Images.Images.Add("BatchAdd", My.Resources._BatchAdd)
         Me.SmallImageList = Images
+        AddHandler Me.MouseClick, AddressOf ListView2_MouseClick
     End Sub
     Sub NextCheck(ByVal frm As frmMain)
         If BatchActive = False Then Exit Sub

@@ -93,7 +93,7 @@ Partial Public NotInheritable Class frmMain
 
     Private Sub btnduoTutor1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        If Len(lvwBatch.Text) = 0 Then
+        If lvwBatch.Items.Count = 0 Then
             MessageBox.Show("Can't auto login well. Sorry.", "Dev:", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If

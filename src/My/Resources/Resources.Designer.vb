@@ -506,7 +506,7 @@ Namespace My.Resources
         End Property
 
         '''<summary>
-        '''  Looks up a localized string similar to Start batch.
+        '''  Looks up a localized string similar to Log in.
         '''</summary>
         Friend ReadOnly Property BatchFileText() As String
             Get
