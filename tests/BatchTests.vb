@@ -65,8 +65,6 @@ Public Class BatchTests
                    Assert.Equal({Watch & "gtrLesson01", Watch & "catPiano_x9", Watch & "drumCover-7"}, Links(Main))
                    Assert.Equal(Links(Main), File.ReadAllLines(ListFile))
                    Assert.Contains("2 link(s) added to the download list.", Application.OpenForms.Cast(Of Form)().Select(Function(Open) Open.Text))
-                   ' Mono's NotifyIcon stays out of the form's container, so closing the form leaves it and its balloon.
-                   Main.NotifyIcon.Dispose()
                End Sub)
     End Sub
 
