@@ -89,4 +89,36 @@ Public Class PageTests
                    Assert.False(Main.cmdRemove.Enabled)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ThumbnailClickOpensTheVideoPageInTheBrowser()
+        ' Mono looks the address up as a command on PATH: the browser stand-in stands under its name.
+        Dim Links As String = Path.Combine(Path.GetTempPath(), "links-" & Guid.NewGuid().ToString("N"))
+        Dim Record As String = Path.Combine(Links, "record.txt")
+        Directory.CreateDirectory(Path.Combine(Links, "http:", "www.youtube.com"))
+        Dim Browser As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "bin", "xdg-open"))
+        Process.Start("ln", "-s " & Browser & " " & Path.Combine(Links, "http:", "www.youtube.com", "watch?v=gtrLesson01")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", Links & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        Environment.SetEnvironmentVariable("OPEN_RECORD", Record)
+        Ui.Run(Sub()
+                   Dim Main As frmMain = Program.Start(Site)
+                   Program.LoadVideo(Main, "gtrLesson01")
+                   GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.picVideo, {EventArgs.Empty})
+                   Assert.True(Ui.WaitFor(Function() File.Exists(Record), 10))
+                   Assert.Equal({"http://www.youtube.com/watch?v=gtrLesson01"}, File.ReadAllLines(Record))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PasteWarnsWithoutTheHiddenWatchPrefix()
+        Ui.Run(Sub()
+                   Dim Main As frmMain = Program.Start(Site)
+                   Dim Seen As List(Of String) = Ui.AnswerDialogs(DialogResult.OK)
+                   Clipboard.SetText("http://www.youtube.com/watch?v=gtrLesson01")
+                   Main.cmdClipboard.PerformClick()
+                   ' The paste check compares with a hidden string, empty here, so it warns.
+                   Assert.Single(Seen)
+                   Assert.Equal("", Main.txtYouTube.Text)
+               End Sub)
+    End Sub
 End Class

@@ -72,12 +72,13 @@ Friend Module Ui
                                          Sightings.Remove(Gone)
                                      Next
                                      For Each Dialog As Form In Open
-                                         ' A dialog is answered once while it shows; Mono keeps a reused dialog's
-                                         ' last result, so that is cleared first, and a dialog whose answer did not
-                                         ' end its modal loop is closed with it.
-                                         If Not Sightings.ContainsKey(Dialog) Then
-                                             Sightings(Dialog) = 1
+                                         ' A dialog is answered once, on the tick after it first shows, when its Load
+                                         ' has run; Mono keeps a reused dialog's last result, so that is cleared first,
+                                         ' and a dialog whose answer did not end its modal loop is closed with it.
+                                         Sightings(Dialog) = If(Sightings.ContainsKey(Dialog), Sightings(Dialog), 0) + 1
+                                         If Sightings(Dialog) = 1 Then
                                              AddHandler Dialog.VisibleChanged, Sub() Sightings.Remove(Dialog)
+                                         ElseIf Sightings(Dialog) = 2 Then
                                              If Dialog.DialogResult <> DialogResult.None Then Dialog.DialogResult = DialogResult.None
                                              Handler(Dialog)
                                          ElseIf Dialog.DialogResult <> DialogResult.None Then

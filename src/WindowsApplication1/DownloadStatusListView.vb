@@ -26,6 +26,10 @@ Public NotInheritable Class DownloadStatusListView
     Private Const FileColumn As Integer = 0
     Private Const SpeedColumn As Integer = 1
     Private Const InfoColumn As Integer = 2
+    ''' <summary>
+    ''' Raised when a download outside batch mode has finished; UserState is its DownloadState.
+    ''' </summary>
+    Public Event DownloadCompleted As System.ComponentModel.AsyncCompletedEventHandler
 
     Public Sub New()
         ' Double buffering cuts flicker from the frequent progress redraws.
@@ -145,6 +149,7 @@ Public NotInheritable Class DownloadStatusListView
             ElseIf My.Settings.RemoveDownErr Then
                 item.Remove()
             End If
+            RaiseEvent DownloadCompleted(Me, New System.ComponentModel.AsyncCompletedEventArgs(Nothing, False, e.State))
         End If
     End Sub
 

@@ -35,8 +35,8 @@ Public NotInheritable Class frmHistory
             ' line.
             ToolStripProgressBar.Maximum = Lines.Length
 
-            ' Every line must split into exactly three fields; any other count empties the list
-            ' and stops, leaving the file untouched.
+            ' Every line must split into exactly three fields; any other count empties the list,
+            ' deletes the file and stops.
             For Each TextLine In Lines
                 Fields = Split(TextLine, vbTab)
                 If Fields.Length = 3 Then
@@ -47,6 +47,7 @@ Public NotInheritable Class frmHistory
                     TextHistory.Items.Clear()
                     ToolStripProgressBar.Value = 0
                     ToolStripStatusLabel.Text = "No hay historial"
+                    IO.File.Delete(AppDataFolder & "\history.txt")
                     MessageBox.Show("El archivo de historial no es vÃ¡lido.", "YouTube HD Transfer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If

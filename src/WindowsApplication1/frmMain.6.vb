@@ -58,10 +58,10 @@ Partial Public Class frmMain
             If My.Settings.SaveHistoryText = True Then
 
                 'Save the History
-                ' [date] [sep] [le Label] [sep] [url for retrieval]
-                Dim saveString() As String = {CStr(Now), Space(6), CurrentVideo.Title, Space(6), txtYouTube.Text}
+                ' [le Label] [tab] [date] [tab] [url for retrieval], as frmHistory reads it
+                Dim saveString() As String = {CurrentVideo.Title, vbTab, CStr(Now), vbTab, txtYouTube.Text}
 
-                ' For example, the line reads: date, six spaces, title, six spaces, URL.
+                ' For example, the line reads: title, tab, date, tab, URL.
                 writeHist(String.Concat(saveString))
 
             End If

@@ -184,6 +184,7 @@ Partial Public NotInheritable Class frmMain
         AddHandler txtYouTube.TextChanged, AddressOf GetShowData
         AddHandler cmdClipboard.Click, AddressOf mnuPasteUrl_Click
         AddHandler cmdDownload.Click, AddressOf btnWatch_Click
+        AddHandler lvwDownloads.DownloadCompleted, AddressOf BackgroundWorker1_RunWorkerCompleted
         AddHandler cmdPreview.Click, AddressOf mnuPreviewVideo_Click
         AddHandler cmdRemove.Click, AddressOf mnuStopPreview_Click
         AddHandler picVideo.Click, AddressOf btnProcessYT_Click
@@ -260,7 +261,10 @@ Partial Public NotInheritable Class frmMain
     ''' Shows the text in a balloon of the tray icon.
     ''' </summary>
     Private Sub ShowNotification(ByVal Text As String, ByVal Picture As Image, ByVal Important As Boolean)
-        NotifyIcon.ShowBalloonTip(3000, AppName, Text, If(Important, ToolTipIcon.Warning, ToolTipIcon.Info))
+        NotifyIcon.BalloonTipTitle = AppName
+        NotifyIcon.BalloonTipText = Text
+        NotifyIcon.BalloonTipIcon = If(Important, ToolTipIcon.Warning, ToolTipIcon.Info)
+        NotifyIcon.ShowBalloonTip(3000)
     End Sub
 
     ''' <summary>
