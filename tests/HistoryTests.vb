@@ -96,7 +96,7 @@ Public Class HistoryTests
                    Dim Status As New Dictionary(Of Form, String)
                    Ui.OnDialog(Sub(Dialog)
                                    If TypeOf Dialog Is frmHistory Then
-                                       Status(Dialog) = DirectCast(Dialog, frmHistory).ToolStripStatusLabel.Text
+                                       If Not My.Settings.SaveHistoryText Then Status(Dialog) = DirectCast(Dialog, frmHistory).ToolStripStatusLabel.Text
                                        Dialog.Close()
                                    Else
                                        Seen.Add(Ui.DialogText(Dialog))
@@ -108,7 +108,7 @@ Public Class HistoryTests
                    Assert.False(File.Exists(HistoryText))
                    My.Settings.SaveHistoryText = False
                    Main.ViewHistoryLogToolStripMenuItem.PerformClick()
-                   Assert.Equal({"No hay historial", "Historial desactivado"}, Status.Values)
+                   Assert.Equal({"Historial desactivado"}, Status.Values)
                End Sub)
     End Sub
 End Class

@@ -96,7 +96,7 @@ Public Class PageTests
         Dim Links As String = Path.Combine(Path.GetTempPath(), "links-" & Guid.NewGuid().ToString("N"))
         Dim Record As String = Path.Combine(Links, "record.txt")
         Directory.CreateDirectory(Path.Combine(Links, "http:", "www.youtube.com"))
-        Dim Browser As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "bin", "xdg-open"))
+        Dim Browser As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(PageTests).Assembly.Location), "..", "..", "..", "..", "stubs", "bin", "xdg-open"))
         Process.Start("ln", "-s " & Browser & " " & Path.Combine(Links, "http:", "www.youtube.com", "watch?v=gtrLesson01")).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", Links & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         Environment.SetEnvironmentVariable("OPEN_RECORD", Record)

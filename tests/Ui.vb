@@ -30,6 +30,18 @@ Friend Module Ui
                      Catch ex As Exception
                          Failure = ex
                      Finally
+                         ' Downloads still running are stopped and the requests under way are let
+                         ' finish (late messages answered), so that none ends in a later test.
+                         AnswerDialogs(DialogResult.OK)
+                         For Each Main As frmMain In Application.OpenForms.OfType(Of frmMain)()
+                             For Each Row As ListViewItem In Main.lvwDownloads.Items
+                                 If TypeOf Row.Tag Is FileDownloader Then DirectCast(Row.Tag, FileDownloader).CancelAsync()
+                             Next
+                             WaitFor(Function() Main.lvwDownloads.Items.Cast(Of ListViewItem)().All(Function(Row) Row.Tag Is Nothing), 10)
+                         Next
+                         WaitFor(Function() Not IsLoadingRelated, 10)
+                         Dim Quiet As Date = Now.AddMilliseconds(500)
+                         WaitFor(Function() Now > Quiet)
                          For Each Watcher As Windows.Forms.Timer In Watchers
                              Watcher.Dispose()
                          Next

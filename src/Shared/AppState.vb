@@ -245,9 +245,9 @@ Namespace [Shared]
                 WriteLog(ex.GetBaseException().Message, Color.Red, False)
                 Return False
             End Try
-            For Each Entry As TB_HISTORY In HistoryItems
+            For Each Entry As TB_HISTORY In HistoryItems.Reverse()
                 ThumbnailImages.Images.Add(If(Entry.stdImage, New Bitmap(1, 1)))
-                Dim Item As ListViewItem = My.Forms.frmMain.lvwHistory.Items.Insert(0, "", ThumbnailImages.Images.Count - 1)
+                Dim Item As ListViewItem = My.Forms.frmMain.lvwHistory.Items.Add("", ThumbnailImages.Images.Count - 1)
                 Item.SubItems.Add(Entry.strTitle)
                 Item.SubItems.Add(Entry.strDate)
                 Item.Tag = Entry.strURL
