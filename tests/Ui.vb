@@ -47,8 +47,6 @@ Friend Module Ui
                          Next
                          Watchers.Clear()
                          For Each Open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                             ' Mono leaves the tray icon out of the form's components, so it goes too.
-                             If TypeOf Open Is frmMain Then DirectCast(Open, frmMain).NotifyIcon.Dispose()
                              Open.Dispose()
                          Next
                          Done.Set()

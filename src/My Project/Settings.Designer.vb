@@ -7,11 +7,25 @@ Namespace My
 
         Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings()), MySettings)
 
+        Private Shared addedHandler As Boolean
+
+        ''' <summary>
+        ''' The first use of the settings has them saved when the program shuts down, if
+        ''' SaveMySettingsOnExit asks for it.
+        ''' </summary>
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
+                If Not addedHandler Then
+                    addedHandler = True
+                    AddHandler Global.My.Application.Shutdown, AddressOf AutoSaveSettings
+                End If
                 Return defaultInstance
             End Get
         End Property
+
+        Private Shared Sub AutoSaveSettings(ByVal sender As Object, ByVal e As EventArgs)
+            If Global.My.Application.SaveMySettingsOnExit Then Global.My.Settings.Save()
+        End Sub
 
         <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("False")> _
         Public Property CheckLowQuality() As Boolean

@@ -301,6 +301,8 @@ Partial Public NotInheritable Class frmMain
         Me.MenuLog = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.MenuBatch = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.NotifyIcon = New System.Windows.Forms.NotifyIcon(Me.components)
+        ' Mono's NotifyIcon does not add itself to the container it is given; Dispose releases it with the form.
+        Me.components.Add(Me.NotifyIcon)
         Me.tmrSpeed = New System.Windows.Forms.Timer(Me.components)
         Me.imgTabs = New System.Windows.Forms.ImageList(Me.components)
         Me.picBanner = New System.Windows.Forms.PictureBox()
