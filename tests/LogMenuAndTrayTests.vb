@@ -62,8 +62,6 @@ Public Class LogMenuAndTrayTests
     Public Sub HelpAndLinkOpenTheAddressAndOpenShowsTheSaveFolder()
         Dim Record As String = TempFile()
         Dim Folder As String = Path.GetTempPath()
-        Dim Stubs As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(LogMenuAndTrayTests).Assembly.Location), "..", "..", "..", "..", "stubs", "bin"))
-        Environment.SetEnvironmentVariable("PATH", Stubs & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         Environment.SetEnvironmentVariable("OPEN_RECORD", Record)
         Dim Opened As Func(Of Integer, Boolean) = Function(Count) Ui.WaitFor(Function() File.Exists(Record) AndAlso File.ReadAllLines(Record).Length = Count, 10)
         Ui.Run(Sub()

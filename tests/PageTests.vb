@@ -92,13 +92,7 @@ Public Class PageTests
 
     <Fact>
     Public Sub ThumbnailClickOpensTheVideoPageInTheBrowser()
-        ' Mono looks the address up as a command on PATH: the browser stand-in stands under its name.
-        Dim Links As String = Path.Combine(Path.GetTempPath(), "links-" & Guid.NewGuid().ToString("N"))
-        Dim Record As String = Path.Combine(Links, "record.txt")
-        Directory.CreateDirectory(Path.Combine(Links, "http:", "www.youtube.com"))
-        Dim Browser As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(PageTests).Assembly.Location), "..", "..", "..", "..", "stubs", "bin", "xdg-open"))
-        Process.Start("ln", "-s " & Browser & " " & Path.Combine(Links, "http:", "www.youtube.com", "watch?v=gtrLesson01")).WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", Links & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        Dim Record As String = Path.Combine(Path.GetTempPath(), "record-" & Guid.NewGuid().ToString("N") & ".txt")
         Environment.SetEnvironmentVariable("OPEN_RECORD", Record)
         Ui.Run(Sub()
                    Dim Main As frmMain = Program.Start(Site)
