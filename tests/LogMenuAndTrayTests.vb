@@ -46,6 +46,23 @@ Public Class LogMenuAndTrayTests
     End Sub
 
     <Fact>
+    Public Sub ErrorLinesKeepTheirColourWrittenBeforeTheLogTabShows()
+        Dim Target As String = TempFile()
+        Dim Site As SiteStub.Server = SiteStub.Server.Start(0)
+        Ui.Run(Sub()
+                   Dim Main As frmMain = Program.Start(Site)
+                   Dim Seen As List(Of String) = Ui.AnswerDialogs(DialogResult.OK)
+                   Main.txtYouTube.Text = "http://www.youtube.com/watch?v=noSuchVid01"
+                   Assert.True(Ui.WaitFor(Function() Seen.Count = 1))
+                   Main.TabControl.SelectedTab = Main.TLog
+                   AnswerSaveAs(Function() Target)
+                   Choose(Main, "ErrorsRTBtoDisk")
+                   Assert.Equal({"The remote server returned an error: (404) Not Found."}, File.ReadAllLines(Target))
+               End Sub)
+        Site.Stop()
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsNameAndVersionAndExitCloses()
         Ui.Run(Sub()
                    Dim Main As frmMain = My.Forms.frmMain

@@ -57,6 +57,9 @@ Namespace [Shared]
         ''' </summary>
         Public Sub WriteLog(ByVal Text As String, ByVal TextColor As Color, ByVal Bold As Boolean)
             Dim Log As RichTextBox = My.Forms.frmMain.RTBLog
+            ' Mono drops the colours of text written before the box has a window handle (while its
+            ' tab page was never shown), so reading Handle creates it first.
+            Dim Created As IntPtr = Log.Handle
             Log.SelectionStart = Log.TextLength
             Log.SelectionLength = 0
             Log.SelectionColor = TextColor
