@@ -50,6 +50,13 @@ Public Class SettingsTests
                         End Sub)
                    Assert.Empty(Messages)
                    Assert.NotEqual("s3cret", My.Settings.ProxyPassword)
+                   ' The settings file alone, read with the empty key, does not give the password.
+                   Dim WithEmptyKey As String = Nothing
+                   Try
+                       WithEmptyKey = AESDecrypt(My.Settings.ProxyPassword, "")
+                   Catch ex As Security.Cryptography.CryptographicException
+                   End Try
+                   Assert.NotEqual("s3cret", WithEmptyKey)
                    Assert.Equal(-1, AppState.UpdateRealTime)
                    Dim Shown As New List(Of Object)
                    Open(Sub(Dialog)
@@ -90,9 +97,13 @@ Public Class SettingsTests
                            Dialog.txtProxyPort.Text = "8"
                            Dialog.txtProxyPort.SelectionStart = 1
                            Seen.Add(Refused("0"c))
+                           ' Shift+Insert pastes past the key filter.
+                           Clipboard.SetText("0a")
+                           Dialog.txtProxyPort.Paste()
+                           Seen.Add(Dialog.txtProxyPort.Text)
                        End Sub)
                    Assert.Equal({"Proxy address is required.", "Proxy port is required.", "Proxy username is required.", "Proxy password is required.", "System does not support a port number greater than 65535."}, Messages)
-                   Assert.Equal(New Object() {True, "", True, True, False, False}, Seen)
+                   Assert.Equal(New Object() {True, "", True, True, False, False, ""}, Seen)
                    Assert.False(My.Settings.EnableProxy)
                    Assert.Equal(RemoveDownErr, My.Settings.RemoveDownErr)
                End Sub)

@@ -114,6 +114,23 @@ Namespace [Shared]
         End Function
 
         ''' <summary>
+        ''' The key of the saved proxy password: random bytes made once for this user and kept in the data
+        ''' folder, protected for the user's account by the system, so the settings file alone does not
+        ''' give the password away.
+        ''' </summary>
+        Public ReadOnly Property PasswordKey() As String
+            Get
+                Dim KeyFile As String = Path.Combine(AppDataFolder, "key.bin")
+                If Not File.Exists(KeyFile) Then
+                    Dim Bytes(31) As Byte
+                    RandomNumberGenerator.Create().GetBytes(Bytes)
+                    File.WriteAllBytes(KeyFile, ProtectedData.Protect(Bytes, Nothing, DataProtectionScope.CurrentUser))
+                End If
+                Return Convert.ToBase64String(ProtectedData.Unprotect(File.ReadAllBytes(KeyFile), Nothing, DataProtectionScope.CurrentUser))
+            End Get
+        End Property
+
+        ''' <summary>
         ''' AES with a key made from the SHA-256 of Key; the random IV leads the Base64 result.
         ''' </summary>
         Public Function AESEncrypt(ByVal PlainText As String, ByVal Key As String) As String
@@ -146,7 +163,7 @@ Namespace [Shared]
             If Not My.Settings.EnableProxy Then Return Nothing
             Dim Proxy As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
             If My.Settings.ProxyRequiresLogin Then
-                Proxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
+                Proxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, PasswordKey))
             End If
             Return Proxy
         End Function

@@ -39,7 +39,7 @@ Public NotInheritable Class ListviewBatch
             If My.Settings.EnableProxy = True Then
                 Dim WProxy As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
                 If My.Settings.ProxyRequiresLogin = True Then
-                    WProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
+                    WProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, PasswordKey))
                 End If
                 WC.Proxy = WProxy
             End If

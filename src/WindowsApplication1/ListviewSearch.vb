@@ -78,7 +78,7 @@ Namespace WindowsApplication1
                 If My.Settings.EnableProxy Then
                     Dim PROXY As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
                     If My.Settings.ProxyRequiresLogin Then
-                        PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
+                        PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, PasswordKey))
                     End If
                     client.Proxy = PROXY
                 End If
@@ -120,7 +120,7 @@ Namespace WindowsApplication1
             If My.Settings.EnableProxy Then
                 Dim PROXY As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
                 If My.Settings.ProxyRequiresLogin Then
-                    PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, ""))
+                    PROXY.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, PasswordKey))
                 End If
                 client.Proxy = PROXY
             End If

@@ -149,7 +149,7 @@ Public NotInheritable Class ListviewSuggestions
                     If My.Settings.ProxyRequiresLogin Then
 
                         ' The stored password is decrypted each time a request is set up.
-                        wcProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, modContentGrabber.AESDecrypt(My.Settings.ProxyPassword, ""))
+                        wcProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, modContentGrabber.AESDecrypt(My.Settings.ProxyPassword, PasswordKey))
 
                     End If
 

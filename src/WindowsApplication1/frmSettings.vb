@@ -48,7 +48,7 @@ Public NotInheritable Class frmSettings
         txtProxyUsername.Text = My.Settings.ProxyUsername
         ' The key argument must match the AESEncrypt call in cmdOK_Click, or the stored password
         ' will not decrypt.
-        txtProxyPassword.Text = Settings.AESDecrypt(My.Settings.ProxyPassword, "")
+        txtProxyPassword.Text = Settings.AESDecrypt(My.Settings.ProxyPassword, PasswordKey)
 
     End Sub
 
@@ -125,7 +125,7 @@ Public NotInheritable Class frmSettings
         My.Settings.ProxyPort = txtProxyPort.Text
         My.Settings.ProxyRequiresLogin = chkProxyRequiresLogin.Checked
         My.Settings.ProxyUsername = txtProxyUsername.Text
-        My.Settings.ProxyPassword = Settings.AESEncrypt(txtProxyPassword.Text, "")
+        My.Settings.ProxyPassword = Settings.AESEncrypt(txtProxyPassword.Text, PasswordKey)
         My.Settings.Save()
 
         Me.Close()
@@ -133,7 +133,7 @@ Public NotInheritable Class frmSettings
     End Sub
 
     Private Sub chkProxyRequiresLogin_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkProxyRequiresLogin.CheckedChanged
-        If chkProxyRequiresLogin.Checked = True Then
+        If chkProxyRequiresLogin.Checked = True And chkEnableProxy.Checked = True Then
             lblUsername.Enabled = True
             lblPassword.Enabled = True
             txtProxyUsername.Enabled = True
@@ -210,9 +210,14 @@ Public NotInheritable Class frmSettings
     Private Sub txtProxyPort_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProxyPort.TextChanged
 
         If Not Len(txtProxyPort.Text) = 0 Then
-            ' CInt cannot fail here, because the box holds only digits and MaxLength 5 caps it at
+            ' Text with anything but digits, pasted with Shift+Insert which the filters let
+            ' through, is cleared. Digits alone cannot fail CInt, as MaxLength 5 caps them at
             ' 99999; for example "70000" is cleared. Clearing raises TextChanged again with empty
             ' text, which the length check skips.
+            If Not txtProxyPort.Text.All(AddressOf Char.IsDigit) Then
+                txtProxyPort.Text = Nothing
+                Exit Sub
+            End If
             If Not CInt(txtProxyPort.Text) <= 65535 Then
                 txtProxyPort.Text = Nothing
                 Dim msgRes As DialogResult = MessageBox.Show("System does not support a port number greater than 65535.", _
