@@ -72,6 +72,8 @@ Public Class DownloadTests
                    SiteStub.Server.ChunkDelay = 100
                    Dim Row As ListViewItem = Download(Main, "drumCover-7")
                    ClickMenu(Row, "OnRemoveClick")
+                   ' Again before the cancel has completed.
+                   ClickMenu(Row, "OnRemoveClick")
                    Assert.True(Ui.WaitFor(Function() Main.lvwDownloads.Items.Count = 0))
                End Sub)
     End Sub

@@ -227,6 +227,8 @@ Public NotInheritable Class DownloadStatusListView
             Dim clearItem As ToolStripMenuItem = New ToolStripMenuItem("Remove finished and failed", My.Resources._DownErr)
             AddHandler clearItem.Click, AddressOf OnClearFinishedClick
             index = menu.Items.Add(clearItem)
+            ' The menu is disposed once it has closed and its click has run.
+            AddHandler menu.Closed, Sub() Me.BeginInvoke(New MethodInvoker(AddressOf menu.Dispose))
             menu.Show(cursorPoint)
         End If
     End Sub
@@ -267,10 +269,13 @@ Public NotInheritable Class DownloadStatusListView
                     Case "Start"
                         downloader = DirectCast(Me.Items(i).Tag, FileDownloader)
                         ' Clearing the Tag after canceling tells the completion handler to delete
-                        ' the row once the cancel finishes.
-                        downloader.CancelAsync()
+                        ' the row once the cancel finishes; a second Remove before then finds no
+                        ' downloader left to cancel.
+                        If downloader IsNot Nothing Then downloader.CancelAsync()
                         Me.Items(i).Tag = Nothing
                     Case "Stop", "Finished", "Error"
+                        progressValues.Remove(Me.Items(i))
+                        downloadUrls.Remove(Me.Items(i))
                         Me.Items(i).Remove()
                 End Select
             End If
@@ -281,6 +286,8 @@ Public NotInheritable Class DownloadStatusListView
         ' Iterates backwards so removals do not skip rows.
         For i As Integer = Me.Items.Count - 1 To 0 Step -1
             If Me.Items(i).ImageKey = "Finished" Or Me.Items(i).ImageKey = "Error" Then
+                progressValues.Remove(Me.Items(i))
+                downloadUrls.Remove(Me.Items(i))
                 Me.Items(i).Remove()
             End If
         Next

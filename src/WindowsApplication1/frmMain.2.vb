@@ -109,6 +109,7 @@ Partial Public Class frmMain
         End If
 
         Dim FolderReady As Boolean = DirExists(txtSavePath.Text)
+        If Not FolderReady AndAlso Not OpenDirBrowser() Then Exit Sub
 
         ' Each format button's Tag holds its link. The first checked button wins, and with none
         ' checked FileLink stays empty.
