@@ -95,8 +95,9 @@ Public Class BatchTests
     End Sub
 
     ''' <summary>
-    ''' 720p is chosen: the first video's file is already there, the second lacks 720p and falls
-    ''' back to 360p, the third is queued as chosen. Links without fmt get the site's first format.
+    ''' 720p is chosen: the first video's file is already there, the second's page is not found, the
+    ''' third lacks 720p and falls back to 360p, the fourth is queued as chosen. Links without fmt
+    ''' get the site's first format.
     ''' </summary>
     <Fact>
     Public Sub BatchModeQueuesTheListSkipsAnExistingFileFallsBackAndEnds()
@@ -107,7 +108,7 @@ Public Class BatchTests
                    Dim Main As frmMain = StartOnBatchTab(Folder)
                    Dim Seen As List(Of String) = Ui.AnswerDialogs(DialogResult.OK)
                    File.WriteAllText(Folder & "Beginner guitar lesson_720p.mp4", "earlier download")
-                   For Each Id As String In {"gtrLesson01", "catPiano_x9", "drumCover-7"}
+                   For Each Id As String In {"gtrLesson01", "noSuchVid01", "catPiano_x9", "drumCover-7"}
                        Main.txtBatch.Text = Watch & Id
                    Next
                    Main.BatchOpt3.Checked = True
@@ -118,6 +119,7 @@ Public Class BatchTests
                    Assert.True(Ui.WaitFor(Function() Main.lvwBatch.Items.Count = 0 AndAlso Not BatchActive))
                    Assert.Equal("Log in", Main.cmdBatchMode.Text)
                    Assert.Equal(Color.Orange.ToArgb(), Logged(Main, "File already exists: Beginner guitar lesson_720p.mp4 - skipped.").ToArgb())
+                   Assert.Equal(Color.Red.ToArgb(), Logged(Main, "Error fetching page: The remote server returned an error: (404) Not Found.").ToArgb())
                    Logged(Main, "Batch finished - the download list is empty.")
                    Dim Rows As ListViewItem() = Main.lvwDownloads.Items.Cast(Of ListViewItem)().ToArray()
                    Assert.Equal({"Cat plays the piano_360p.flv", "Drum cover of a rock classic_720p.mp4"}, Rows.Select(Function(Row) Row.Text).ToArray())

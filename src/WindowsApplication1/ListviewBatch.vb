@@ -43,9 +43,8 @@ Public NotInheritable Class ListviewBatch
                 End If
                 WC.Proxy = WProxy
             End If
-            ' ASCII decoding turns non-ASCII characters in the page into "?", and these can end up
-            ' in the name.
-            WC.Encoding = System.Text.Encoding.ASCII
+            ' UTF-8, so that non-ASCII characters of the title keep their place in the name.
+            WC.Encoding = System.Text.Encoding.UTF8
             WC.DownloadStringAsync(New Uri(Me.Items.Item(0).Text))
         End If
     End Sub
@@ -57,7 +56,7 @@ Public NotInheritable Class ListviewBatch
         Dim FLink As String = ""
         If e.Error IsNot Nothing Then
             WriteLog(My.Resources.FindDownloadError & e.Error.GetBaseException.Message, Color.Red, False)
-            Return
+            GoTo NextItem
         End If
         WriteLog("Reading download page...", Color.Green, False)
         Result = e.Result
@@ -178,10 +177,11 @@ NextItem:
         Wording = False
         ' Fewer than two rows is treated as no links.
         If SplitString Is Nothing OrElse SplitString.Length <= 1 Then GoTo NoMoreLinks
-        ' Every row must begin with a number followed by "|". Otherwise Mid or the Integer
-        ' conversion throws, and nothing in this function catches it.
+        ' A row without "|", such as the empty one after a trailing break, is passed over; any
+        ' other row must begin with a number, or the Integer conversion throws.
         For i = 0 To UBound(SplitString)
             Pos = InStr(SplitString(i), "|")
+            If Pos = 0 Then Continue For
             Quality = Mid(SplitString(i), 1, Pos - 1)
             'The general link search
             Select Case Quality

@@ -42,7 +42,7 @@ Friend Module Pages
             "<span class=""author"">" & H(v.Author) & "</span> <span class=""published"">" & H(v.Published) & "</span>" & vbLf &
             "<span class=""views"">" & v.Views & "</span> <span class=""rating"">" & H(v.Rating) & "</span>" & vbLf &
             "<div class=""description"">" & H(v.Description) & "</div>" & vbLf & "<span>GetDownloadLink~" & H(v.Title) & "</span>" & vbLf &
-            "<object><FORM TARGET=" & Uri.EscapeDataString(String.Join("<BR>", rows)) & "<PARAM NAME=""movie""></object>" & vbLf)
+            "<object><FORM TARGET=" & Uri.EscapeDataString(String.Concat(rows.Select(Function(r) r & "<BR>"))) & "<PARAM NAME=""movie""></object>" & vbLf)
         For Each o In Video.All.Where(Function(x) x.Id <> v.Id AndAlso Not x.Restricted)
             sb.Append("<script>videoTitle.value = &quot;<span dir=""ltr"">" & H(o.Title) & "</span> <img src=""" & Thumb(o.Id) &
                       """> <a href=""http://www.youtube.com/watch?v=" & o.Id & """>" & H(o.Title) & "</a>&quot; , videoSizes</script>" & vbLf)
