@@ -4,6 +4,7 @@ Public Class PageTests
     Private ReadOnly Site As SiteStub.Server = SiteStub.Server.Start(0)
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        SiteStub.Server.MissingThumbnails.Clear()
         Site.Stop()
     End Sub
 
@@ -62,10 +63,12 @@ Public Class PageTests
 
     <Fact>
     Public Sub DoubleClickOnARelatedVideoLoadsIt()
+        ' The site has lost one related video's thumbnail, so that video is not listed.
+        SiteStub.Server.MissingThumbnails.Add("bassGuitar5")
         Ui.Run(Sub()
                    Dim Main As frmMain = Program.Start(Site)
                    Program.LoadVideo(Main, "gtrLesson01")
-                   Assert.True(Ui.WaitFor(Function() Main.lvwSuggestions.Items.Count = 4 AndAlso Not IsLoadingRelated))
+                   Assert.True(Ui.WaitFor(Function() Main.lvwSuggestions.Items.Count = 3 AndAlso Not IsLoadingRelated))
                    Dim Item As ListViewItem = Main.lvwSuggestions.Items(0)
                    Dim Point As Point = New Point(Item.Bounds.X + Item.Bounds.Width \ 2, Item.Bounds.Y + Item.Bounds.Height \ 2)
                    Cursor.Position = Main.lvwSuggestions.PointToScreen(Point)

@@ -217,7 +217,8 @@ Namespace [Shared]
                 Using Client As New WebClient()
                     Client.Proxy = CreateProxy()
                     Using Stream As New MemoryStream(Client.DownloadData(GetSplitString(PageSource, "<link rel=""image_src"" href=""", """", 0)))
-                        Video.VideoImage = Image.FromStream(Stream)
+                        ' A copy, as an image read from a stream needs the stream for as long as it lives.
+                        Video.VideoImage = New Bitmap(Image.FromStream(Stream))
                     End Using
                 End Using
             Catch ex As Exception

@@ -272,7 +272,8 @@ Namespace WindowsApplication1
                 Using byteStream As MemoryStream = New MemoryStream(e.Result)
 
                     byteStream.Position = 0
-                    img = System.Drawing.Image.FromStream(byteStream)
+                    ' A copy, as an image read from a stream needs the stream for as long as it lives.
+                    img = New Bitmap(System.Drawing.Image.FromStream(byteStream))
 
                 End Using
 

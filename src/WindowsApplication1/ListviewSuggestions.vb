@@ -55,8 +55,8 @@ Public NotInheritable Class ListviewSuggestions
 
         Try
 
-            ' Marks loading as in progress; AddImageToListView clears it once every image is added
-            ' or when adding one fails.
+            ' Marks loading as in progress; it is cleared once every image is added, or when
+            ' downloading or adding one fails.
             modContentGrabber.IsLoadingRelated = True
 
             Me.m_ImageList.Images.Clear()
@@ -130,6 +130,9 @@ Public NotInheritable Class ListviewSuggestions
 
         intIndex2 = Me.m_KeysCollection.Count
 
+        ' With no entry there is nothing to load.
+        If intIndex2 = 0 Then modContentGrabber.IsLoadingRelated = False
+
         intIndex1 = intIndex
 
         Do While intIndex1 <= intIndex2
@@ -164,6 +167,8 @@ Public NotInheritable Class ListviewSuggestions
 
             Catch ex As Exception
 
+                modContentGrabber.IsLoadingRelated = False
+
                 Dim dr As DialogResult = MessageBox.Show(ex.ToString)
 
             End Try
@@ -194,13 +199,16 @@ Public NotInheritable Class ListviewSuggestions
 
                 ms.Position = 0
 
-                img = Image.FromStream(ms)
+                ' A copy, as an image read from a stream needs the stream for as long as it lives.
+                img = New Bitmap(Image.FromStream(ms))
 
             End Using
 
             Me.AddImageToListView(DirectCast(e.UserState, String), img)
 
         Catch ex As Exception
+
+            modContentGrabber.IsLoadingRelated = False
 
             modContentGrabber.CustomMessageBox(": **2837**" & ex.ToString, AppName, False)
 

@@ -9,6 +9,7 @@ Public Class Server
     End Sub
 
     Public Shared Property ChunkDelay As Integer = 5 ' ms slept after each 16 KB media chunk
+    Public Shared ReadOnly MissingThumbnails As New HashSet(Of String) ' ids whose thumbnail is answered with 404
     Public ReadOnly Property Port As Integer
     Private ReadOnly listener As TcpListener, auth As String, log As New List(Of String)
     Private running As Boolean = True
@@ -113,7 +114,7 @@ Public Class Server
             html(If(v.Restricted, "<html><body>This video may be inappropriate for some users.</body></html>", Pages.Watch(v)))
         ElseIf path.StartsWith("/vi/") AndAlso path.EndsWith("/default.jpg") Then
             Dim v = Video.Find(path.Substring(4, path.Length - 16))
-            If v Is Nothing Then Return False
+            If v Is Nothing OrElse MissingThumbnails.Contains(v.Id) Then Return False
             Send(st, "200 OK", "image/png", Pages.Thumbnail(v.Id))
         ElseIf path = "/get_video" Then
             Dim v = Video.Find(q("video_id"))
