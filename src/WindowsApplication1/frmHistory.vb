@@ -70,7 +70,8 @@ Public NotInheritable Class frmHistory
             Else
                 ToolStripStatusLabel.Text = "Historial desactivado"
             End If
-            If IO.File.Exists(AppDataFolder & "\history.txt") Then
+            ' A file that could not be read at all may still be valid, so it is kept.
+            If IO.File.Exists(AppDataFolder & "\history.txt") AndAlso Lines IsNot Nothing Then
                 IO.File.Delete(AppDataFolder & "\history.txt")
             End If
             MessageBox.Show("El archivo de historial no es vÃ¡lido.", "YouTube HD Transfer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -123,6 +124,7 @@ Public NotInheritable Class frmHistory
                 StreamWriter1.Close()
             Catch ex2 As Exception
             End Try
+            MessageBox.Show(ex.Message, "YouTube HD Transfer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub

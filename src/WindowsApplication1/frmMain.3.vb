@@ -50,6 +50,7 @@ Partial Public NotInheritable Class frmMain
             If My.Settings.UpdateRequired = True Then
                 My.Settings.Upgrade()
                 My.Settings.UpdateRequired = False
+                Common.UpdateRealTime = My.Settings.UpdateRealTime
             End If
 
             ' Any failure here is ignored and the form keeps its designer size.

@@ -80,7 +80,10 @@ Public NotInheritable Class modWinInet
             ReDim sBuffer(BUFFER_SIZE - 1)
             Dim lRetVal As Boolean = InternetReadFile(hURL, sBuffer, BUFFER_SIZE, lNumberOfBytesRead) <> 0
             If Not lRetVal Then
-                Throw New Exception(GetSystemErrorMessage(Runtime.InteropServices.Marshal.GetLastWin32Error()))
+                ' The error is read before the close, which would replace it.
+                Dim ReadError As Integer = Runtime.InteropServices.Marshal.GetLastWin32Error()
+                InternetCloseHandle(hURL)
+                Throw New Exception(GetSystemErrorMessage(ReadError))
             End If
             ' Only the bytes actually read are written, so a short last chunk adds no padding.
             bw.Write(sBuffer, 0, lNumberOfBytesRead)
