@@ -136,6 +136,7 @@ Public NotInheritable Class ListViewYouTube
 
                 ' draw the completed part of the progress
                 e.Graphics.FillRectangle(linearGradientBrush, e.Bounds.Left + 5, e.Bounds.Top + 61, completedSectionWidth - 7, e.Bounds.Height - 71)
+                linearGradientBrush.Dispose()
 
                 ' Fixed pixel offsets lay out three text lines at +7, +24 and +41, then the bar
                 ' frame at +60. The fill sits one pixel inside the frame.
@@ -428,6 +429,8 @@ Public NotInheritable Class ListViewYouTube
             Dim clearItemtoolStripMenuItem As New ToolStripMenuItem("Clear finished", My.Resources.status_db_clear)
             AddHandler clearItemtoolStripMenuItem.Click, AddressOf Me.clearItemtoolStripMenuItem_Click
             cms.Items.Add(clearItemtoolStripMenuItem)
+            ' The menu is disposed once it has closed and its click has run.
+            AddHandler cms.Closed, Sub() Me.BeginInvoke(New MethodInvoker(AddressOf cms.Dispose))
             cms.Show(clickPoint)
 
         End If
@@ -504,6 +507,8 @@ Public NotInheritable Class ListViewYouTube
 
                     Case 1, 2, 3
 
+                        Dim success2 As Boolean = Me.item_videoName.Remove(Me.Items(i))
+                        Dim success3 As Boolean = Me.item_fileURL.Remove(Me.Items(i))
                         Me.Items(i).Remove()
 
                 End Select
@@ -524,6 +529,8 @@ Public NotInheritable Class ListViewYouTube
 
             If lvi.TimeLeft = 2 Or lvi.TimeLeft = 3 Then
 
+                Dim success2 As Boolean = Me.item_videoName.Remove(Me.Items(i))
+                Dim success3 As Boolean = Me.item_fileURL.Remove(Me.Items(i))
                 Me.Items(i).Remove()
 
             End If

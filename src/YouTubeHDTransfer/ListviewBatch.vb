@@ -61,11 +61,10 @@ Namespace YouTubeHDTransfer
             Dim strUrl As String = ""
             Dim strReturn As String = ""
             Dim strCheck As String = ""
-            ' On a failed request the item stays at the head of the queue and no next item is
-            ' started.
+            ' On a failed request the item is dropped at Jump like any other, and the next one starts.
             If e.Error IsNot Nothing Then
                 WriteToStatusTimer("Error on : " & GetMainHost(e.Error.Message), ImageStatus, False)
-                Exit Sub
+                GoTo Jump
             End If
             WriteToStatusTimer("Checking for Restriction", My.Resources.ImageStatusbar, False)
             strEntire = e.Result
@@ -111,7 +110,7 @@ Namespace YouTubeHDTransfer
 
                 ' Synchronous download, so the handler waits for the thumbnail before naming the
                 ' file.
-                hetbeeld = Image.FromStream(New MemoryStream((New WebClient).DownloadData("http://img.youtube.com/vi/" & strTitle & "/default.jpg")))
+                hetbeeld = Image.FromStream(New MemoryStream((New WebClient).DownloadData("http://img.youtube.com/vi/" & strCheck & "/default.jpg")))
 
                 Select Case Options.NamingMode
                     Case 0
@@ -134,8 +133,8 @@ Namespace YouTubeHDTransfer
                     AddNewDown(FormMain.LvVideosDownloaded, strReturn, FormMain.TxtDownloadLocation.Text & strUrl & Hetstreng, strUrl & Hetstreng, hetbeeld, 0)
                 End If
             End If
-' Reached on every path except a failed request. The item is dropped whether it was added, skipped
-' as a duplicate or not parsed.
+' Reached on every path. The item is dropped whether it was added, skipped as a duplicate, not
+' parsed or not fetched.
 Jump:
             If Me.Items.Count > 0 Then
                 Me.Items(0).Remove()

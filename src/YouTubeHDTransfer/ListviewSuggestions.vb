@@ -36,8 +36,8 @@ Namespace YouTubeHDTransfer
             Dim last As Integer = 0
             Dim total As Integer = 0
             Try
-                ' Stays set until the last thumbnail is added or an add fails, both handled in
-                ' AddVpic.
+                ' Stays set until the last thumbnail is added, or a download or an add fails, or
+                ' there is no entry.
                 IsLoadingRelated = True
                 Li.Images.Clear()
                 Me.Items.Clear()
@@ -47,14 +47,14 @@ Namespace YouTubeHDTransfer
             Catch ex As Exception
             End Try
             Try
-                ' Each pass searches from just after the previous item marker, so the scan only
-                ' moves forward through the page. It stops when either marker is missing.
+                ' Each pass reads one item, from just after its marker to its "</li>", and the next
+                ' pass searches on from there, so the scan only moves forward through the page. It
+                ' stops when either is missing.
                 While True
-                    ' Start at the '<div id="watch-other-vids"'.
-                    first = strText.IndexOf(cstrLookFor, last + 1)
-                    last = strText.IndexOf(cstrLookFor2, first + 1)
+                    first = strText.IndexOf(cstrLookFor2, last + 1)
+                    last = strText.IndexOf("</li>", first + 1)
                     If first = -1 Or last = -1 Then Exit While
-                    strVideoTitle = strText.Substring(first, last - first)
+                    strVideoTitle = strText.Substring(first + cstrLookFor2.Length, last - first - cstrLookFor2.Length)
                     ' Segments that still contain "<li class=" are skipped.
                     If Not strVideoTitle.Contains("<li class=") Then
                         strNewVideo = GetTitleforBroadcaster(strVideoTitle)
@@ -80,6 +80,8 @@ Namespace YouTubeHDTransfer
         End Sub
         Private Sub SetAllThumbs()
             Dim first As Integer = 1
+            ' With no entry there is nothing to load.
+            If relatedlinkcol.Count = 0 Then IsLoadingRelated = False
             ' Collection indices start at 1, matching the keys built in GrabRelated.
             For i As Integer = first To relatedlinkcol.Count
                 Try
@@ -96,6 +98,7 @@ Namespace YouTubeHDTransfer
                 Catch ex As Exception
                     ' A failure to start one download is reported, and the loop carries on with
                     ' the rest.
+                    IsLoadingRelated = False
                     Dim dres As DialogResult = MessageBox.Show(ex.Message)
                 End Try
             Next
@@ -117,12 +120,14 @@ Namespace YouTubeHDTransfer
                 data = New MemoryStream(e.Result)
                 Try
                     data.Position = 0
-                    img = New Bitmap(data)
+                    ' A copy, as a bitmap read from a stream needs the stream for as long as it lives.
+                    img = New Bitmap(New Bitmap(data))
                 Finally
                     If IsNothing(data) = False Then data.Dispose()
                 End Try
                 Me.AddVpic(DirectCast(e.UserState, String), img)
             Catch ex As Exception
+                IsLoadingRelated = False
                 WriteToStatusTimer("Related thumbnail has been disposed : " & ex.Message, ImageStatus, False)
                 Exit Sub
             End Try
@@ -177,7 +182,8 @@ Namespace YouTubeHDTransfer
                 Dim s3 As String = ControlChars.Quote
                 Dim i As Integer = 0
 
-                test = s1 & GetBetween(msend, s2, s3, i)
+                ' The address between 'src="' and '" alt='.
+                test = GetBetween(msend, s1 & s3, s3 & s2, i)
 
                 If test = String.Empty Then
                     WriteToStatusTimer("Can't find the 'videosrc', trying again.", ImageStatus, False)
@@ -203,7 +209,7 @@ Namespace YouTubeHDTransfer
                     WriteToStatusTimer("Can't find the 'relatedlink', trying again.", ImageStatus, False)
                     Return String.Empty
                 Else
-                    strReturn = "http://youtube.com" & test
+                    strReturn = "http://youtube.com" & s1 & test
                 End If
             Catch ex As Exception
                 Return String.Empty

@@ -99,7 +99,10 @@ Public NotInheritable Class modWinInet
 
             If (isRead = False) Then
 
-                Throw New Exception(Marshal.GetLastWin32Error().ToString())
+                ' The error is read before the close, which would replace it.
+                Dim readError As Integer = Marshal.GetLastWin32Error()
+                InternetCloseHandle(connection)
+                Throw New Exception(readError.ToString())
 
             End If
 
