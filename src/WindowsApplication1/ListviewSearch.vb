@@ -141,9 +141,11 @@ Namespace WindowsApplication1
             Dim i As Integer = 0
 
             If e.Error IsNot Nothing Then
-                ' Returning here skips the toggle below, so the other page's reply no longer
-                ' counts as the last one.
+                ' A failed reply still counts in the toggle, as below, so that when it is the
+                ' last one the other page's results are shown.
                 WriteLog("No internet connection available!" & e.Error.Message.ToString(), Color.Red, False)
+                bFirstPage = Not bFirstPage
+                If bFirstPage = True And colTitle.Count > 0 Then DownloadThumbnails()
                 Exit Sub
             End If
 
