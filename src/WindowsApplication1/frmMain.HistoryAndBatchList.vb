@@ -8,7 +8,7 @@ Partial Public Class frmMain
 
 #Region "Download buton Handlers"
 
-    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+    Private Sub lvwDownloads_DownloadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
 
         'Look for a duplicate in the listview
         Dim bDupFound As Boolean = False
@@ -70,7 +70,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub lstDownloadLinks_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lvwBatch_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
         Dim sYouTubeID As String
         sYouTubeID = txtYouTube.Text
@@ -83,14 +83,14 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cmdRefreshLinkList_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SettingsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim frmSet As New frmSettings
         Dim OpenSettDialog As DialogResult = frmSet.ShowDialog
 
     End Sub
 
-    Private Sub btnRefreshHist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ViewHistoryLogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Dim frmHist As New frmHistory
         Dim openHistDialog As DialogResult = frmHist.ShowDialog()
@@ -100,26 +100,26 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Menu Item Click Handlers"
-    Private Sub HelpAboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AboutYouTubeHDTransferToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim frmAb As New frmAbout
         Dim OpenAboutDialog As DialogResult = frmAb.ShowDialog
 
     End Sub
 
-    Private Sub HelpWebsiteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub VisitOnlineHelpPageToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         System.Diagnostics.Process.Start("http://ytd.example")
 
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lblHyperlink_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
 
         System.Diagnostics.Process.Start("http://ytd.example")
 
     End Sub
 
-    Private Sub ImportDownloadsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdLoadList_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim linksAdded As Integer = 0
 
@@ -174,7 +174,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub btnAddLink_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txtBatch_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim sLink As String = Trim(txtBatch.Text)
 
@@ -201,7 +201,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub DeleteCompletedToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveSelectedYouTubeURLsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         lvwBatch.BeginUpdate()
 
@@ -232,7 +232,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub DeleteAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveAllYouTubeURLsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         ' Nothing is cleared or deleted unless the user answers Yes.
         If MessageBox.Show("Delete all links from the download list?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then

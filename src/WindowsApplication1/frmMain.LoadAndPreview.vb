@@ -96,7 +96,7 @@ Partial Public NotInheritable Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub mnuPreviewVideo_Click(sender As Object, e As System.EventArgs)
+    Private Sub cmdPreview_Click(sender As Object, e As System.EventArgs)
         Common.WriteLog(GetString(12320) & Common.CurrentVideo.Title, Color.Black, False)
         ' Loading into level 0 replaces whatever movie is playing. CurrentVideo must be set before
         ' this menu runs.
@@ -110,7 +110,7 @@ Partial Public NotInheritable Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub mnuStopPreview_Click(sender As Object, e As System.EventArgs)
+    Private Sub cmdRemove_Click(sender As Object, e As System.EventArgs)
         Common.WriteLog(GetString(12390), Color.Black, False)
         cmdRemove.Enabled = False
         ' Stopping works by loading a different movie into level 0 over the preview.
@@ -122,7 +122,7 @@ Partial Public NotInheritable Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub mnuPasteUrl_Click(sender As Object, e As System.EventArgs)
+    Private Sub cmdClipboard_Click(sender As Object, e As System.EventArgs)
         Dim ClipboardData As IDataObject = Clipboard.GetDataObject
         Dim _String As String
         With ClipboardData

@@ -6,7 +6,7 @@ Partial Public NotInheritable Class frmMain
 
     Dim fd As SaveFileDialog
 
-    Private Sub mnuData_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub MenuLog_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
         MenuLog.Close()
 
         Select Case Trim(e.ClickedItem.Name)
@@ -91,7 +91,7 @@ Partial Public NotInheritable Class frmMain
         End Select
     End Sub
 
-    Private Sub btnduoTutor1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdBatchMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         If lvwBatch.Items.Count = 0 Then
             MessageBox.Show("Can't auto login well. Sorry.", "Dev:", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -117,13 +117,13 @@ Partial Public NotInheritable Class frmMain
         lvwBatch.NextCheck(Me)
     End Sub
 
-    Private Sub mnuMostViewed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdMostViewed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Text = "YouTube HD Transfer - Most Viewed"
         WriteLog("Loading most viewed videos...", Color.Black, False)
         lvwSearch.GetMostViewed()
     End Sub
 
-    Private Sub cmbServerType_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtSearch_KeyDown(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.Enter Then
             StartSearch()
             ' Stops Enter from also reaching the combo box.

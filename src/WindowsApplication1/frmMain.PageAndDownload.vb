@@ -7,9 +7,9 @@ Partial Public Class frmMain
 
     Private TVShowList As WebClient
 
-    Private Sub GetShowDataCompleted(ByVal sender As Object, ByVal e As DownloadStringCompletedEventArgs)
+    Private Sub GetVideoPageCompleted(ByVal sender As Object, ByVal e As DownloadStringCompletedEventArgs)
         ' Detach first so this handler runs once per request; the next fetch must attach it again.
-        RemoveHandler WebClient.DownloadStringCompleted, AddressOf GetShowDataCompleted
+        RemoveHandler WebClient.DownloadStringCompleted, AddressOf GetVideoPageCompleted
 
         Me.Text = ""
 
@@ -93,7 +93,7 @@ Partial Public Class frmMain
         cmdDownload.Enabled = True
     End Sub
 
-    Private Sub btnWatch_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDownload_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim NameCount As Integer
         Dim FileExt As String
         Dim FileName As String = ""

@@ -103,10 +103,10 @@ Partial Public Class frmMain
 
 #Region " Form Proceedings "
 
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim pntLocation As Point
 
-        ' When minimized, the form is hidden. Form1_MouseDoubleClick shows and activates it again.
+        ' When minimized, the form is hidden. NotifyIcon_MouseDoubleClick shows and activates it again.
         Select Case Me.WindowState = FormWindowState.Minimized
             Case True
                 Me.Hide()
@@ -144,14 +144,14 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub Form1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub NotifyIcon_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Me.Show()
         Me.WindowState = FormWindowState.Normal
         Me.Activate()
         Me.Focus()
     End Sub
 
-    Private Sub lvResults_MouseDoubleClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub lvwSuggestions_MouseDoubleClick(ByVal sender As Object, ByVal e As MouseEventArgs)
 
         ' Double clicks are ignored while a search is running.
         If IsLoadingRelated = True Then Exit Sub
@@ -167,7 +167,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub lvSearch_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lvwSearch_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim pntLvClick As Point = lvwSearch.PointToClient(Cursor.Position)
         If Not IsNothing(pntLvClick) Then
@@ -180,7 +180,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub lvFavorites_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lvwHistory_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim pntLvClick As Point = lvwHistory.PointToClient(Cursor.Position)
         If Not IsNothing(pntLvClick) Then
@@ -197,7 +197,7 @@ Partial Public Class frmMain
 
 #Region " Directory Browser "
 
-    Private Sub btnBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim blnSuccess As Boolean = OpenDirBrowser()
     End Sub
 
@@ -250,14 +250,14 @@ Partial Public Class frmMain
 
 #Region " Start Dir Processes "
 
-    Private Sub btnProcess_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         ' The save folder is passed as the argument to the program named in resDirProcess.
         Process.Start(My.Resources.resDirProcess, txtSavePath.Text)
 
     End Sub
 
-    Private Sub btnProcessYT_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub picVideo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim strUrl As String = txtYouTube.Text
         ' "And" evaluates both sides. The video is opened only when a thumbnail is loaded and the

@@ -179,43 +179,43 @@ Partial Public NotInheritable Class frmMain
         dlgFolderBrowser = FolderDialog
         AddHandler Me.Load, AddressOf frmMain_Load
         AddHandler Me.FormClosing, AddressOf frmMain_FormClosing
-        AddHandler Me.Resize, AddressOf Form1_Resize
-        AddHandler NotifyIcon.MouseDoubleClick, AddressOf Form1_MouseDoubleClick
-        AddHandler txtYouTube.TextChanged, AddressOf GetShowData
-        AddHandler cmdClipboard.Click, AddressOf mnuPasteUrl_Click
-        AddHandler cmdDownload.Click, AddressOf btnWatch_Click
-        AddHandler lvwDownloads.DownloadCompleted, AddressOf BackgroundWorker1_RunWorkerCompleted
-        AddHandler cmdPreview.Click, AddressOf mnuPreviewVideo_Click
-        AddHandler cmdRemove.Click, AddressOf mnuStopPreview_Click
-        AddHandler picVideo.Click, AddressOf btnProcessYT_Click
-        AddHandler lvwSuggestions.MouseDoubleClick, AddressOf lvResults_MouseDoubleClick
-        AddHandler cmdBrowse.Click, AddressOf btnBrowse_Click
-        AddHandler cmdOpen.Click, AddressOf btnProcess_Click
+        AddHandler Me.Resize, AddressOf frmMain_Resize
+        AddHandler NotifyIcon.MouseDoubleClick, AddressOf NotifyIcon_MouseDoubleClick
+        AddHandler txtYouTube.TextChanged, AddressOf GetVideoPage
+        AddHandler cmdClipboard.Click, AddressOf cmdClipboard_Click
+        AddHandler cmdDownload.Click, AddressOf cmdDownload_Click
+        AddHandler lvwDownloads.DownloadCompleted, AddressOf lvwDownloads_DownloadCompleted
+        AddHandler cmdPreview.Click, AddressOf cmdPreview_Click
+        AddHandler cmdRemove.Click, AddressOf cmdRemove_Click
+        AddHandler picVideo.Click, AddressOf picVideo_Click
+        AddHandler lvwSuggestions.MouseDoubleClick, AddressOf lvwSuggestions_MouseDoubleClick
+        AddHandler cmdBrowse.Click, AddressOf cmdBrowse_Click
+        AddHandler cmdOpen.Click, AddressOf cmdOpen_Click
         AddHandler cmdSearch.Click, Sub() StartSearch()
-        AddHandler txtSearch.KeyDown, AddressOf cmbServerType_KeyDown
-        AddHandler cmdMostViewed.Click, AddressOf mnuMostViewed_Click
-        AddHandler lvwSearch.DoubleClick, AddressOf lvSearch_DoubleClick
-        AddHandler lvwHistory.DoubleClick, AddressOf lvFavorites_DoubleClick
-        AddHandler lvwBatch.MouseClick, AddressOf lstDownloadLinks_MouseClick
-        AddHandler txtBatch.TextChanged, AddressOf btnAddLink_Click
-        AddHandler cmdBatchMode.Click, AddressOf btnduoTutor1_Click
-        AddHandler cmdLoadList.Click, AddressOf ImportDownloadsToolStripMenuItem_Click
-        AddHandler RemoveSelectedYouTubeURLsToolStripMenuItem.Click, AddressOf DeleteCompletedToolStripMenuItem_Click
-        AddHandler RemoveAllYouTubeURLsToolStripMenuItem.Click, AddressOf DeleteAllToolStripMenuItem_Click
-        AddHandler MenuLog.ItemClicked, AddressOf mnuData_Click
+        AddHandler txtSearch.KeyDown, AddressOf txtSearch_KeyDown
+        AddHandler cmdMostViewed.Click, AddressOf cmdMostViewed_Click
+        AddHandler lvwSearch.DoubleClick, AddressOf lvwSearch_DoubleClick
+        AddHandler lvwHistory.DoubleClick, AddressOf lvwHistory_DoubleClick
+        AddHandler lvwBatch.MouseClick, AddressOf lvwBatch_MouseClick
+        AddHandler txtBatch.TextChanged, AddressOf txtBatch_TextChanged
+        AddHandler cmdBatchMode.Click, AddressOf cmdBatchMode_Click
+        AddHandler cmdLoadList.Click, AddressOf cmdLoadList_Click
+        AddHandler RemoveSelectedYouTubeURLsToolStripMenuItem.Click, AddressOf RemoveSelectedYouTubeURLsToolStripMenuItem_Click
+        AddHandler RemoveAllYouTubeURLsToolStripMenuItem.Click, AddressOf RemoveAllYouTubeURLsToolStripMenuItem_Click
+        AddHandler MenuLog.ItemClicked, AddressOf MenuLog_ItemClicked
         AddHandler ExitToolStripMenuItem.Click, Sub() Close()
-        AddHandler SettingsToolStripMenuItem.Click, AddressOf cmdRefreshLinkList_Click
-        AddHandler ViewHistoryLogToolStripMenuItem.Click, AddressOf btnRefreshHist_Click
-        AddHandler AboutYouTubeHDTransferToolStripMenuItem.Click, AddressOf HelpAboutToolStripMenuItem_Click
-        AddHandler VisitOnlineHelpPageToolStripMenuItem.Click, AddressOf HelpWebsiteToolStripMenuItem_Click
-        AddHandler lblHyperlink.LinkClicked, AddressOf LinkLabel1_LinkClicked
+        AddHandler SettingsToolStripMenuItem.Click, AddressOf SettingsToolStripMenuItem_Click
+        AddHandler ViewHistoryLogToolStripMenuItem.Click, AddressOf ViewHistoryLogToolStripMenuItem_Click
+        AddHandler AboutYouTubeHDTransferToolStripMenuItem.Click, AddressOf AboutYouTubeHDTransferToolStripMenuItem_Click
+        AddHandler VisitOnlineHelpPageToolStripMenuItem.Click, AddressOf VisitOnlineHelpPageToolStripMenuItem_Click
+        AddHandler lblHyperlink.LinkClicked, AddressOf lblHyperlink_LinkClicked
     End Sub
 
     ''' <summary>
     ''' Fetches the watch page once txtYouTube holds a watch address (the 31-character prefix and at
-    ''' least 11 more); GetShowDataCompleted reads it.
+    ''' least 11 more); GetVideoPageCompleted reads it.
     ''' </summary>
-    Private Sub GetShowData(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GetVideoPage(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Url As String = Trim(txtYouTube.Text)
         If Len(Url) < 42 OrElse Not Url.StartsWith(My.Resources.resUrlPrefix) Then Exit Sub
 
@@ -223,7 +223,7 @@ Partial Public NotInheritable Class frmMain
         WebClient = New System.Net.WebClient()
         WebClient.Proxy = CreateProxy()
         WebClient.Encoding = System.Text.Encoding.UTF8
-        AddHandler WebClient.DownloadStringCompleted, AddressOf GetShowDataCompleted
+        AddHandler WebClient.DownloadStringCompleted, AddressOf GetVideoPageCompleted
         WriteLog("Fetching " & Url, Color.Black, False)
         WebClient.DownloadStringAsync(New Uri(Url))
     End Sub
