@@ -92,18 +92,18 @@ Public NotInheritable Class DownloadStatusListView
         Dim downloader As FileDownloader = DirectCast(sender, FileDownloader)
         Dim item As ListViewItem = downloaders(downloader)
         If e.Error IsNot Nothing Then
-            Functions.WriteLog("Unable to download file #" & item.Text & ": " & e.Error.GetBaseException().Message, Color.Red, False)
+            WriteLog("Unable to download file #" & item.Text & ": " & e.Error.GetBaseException().Message, Color.Red, False)
             item.SubItems(1).Text = "Error"
             item.SubItems(2).Text = e.Error.GetBaseException().Message
             item.ImageKey = "Error"
             item.Tag = Nothing
             downloaders.Remove(downloader)
             Dim driveInfoFreeSpace As IO.DriveInfo = New IO.DriveInfo(My.Forms.frmMain.txtSavePath.Text)
-            My.Forms.frmMain.StatusDiskSize.Text = "Free space: " & Functions.FormatSize(driveInfoFreeSpace.AvailableFreeSpace)
+            My.Forms.frmMain.StatusDiskSize.Text = "Free space: " & FormatSize(driveInfoFreeSpace.AvailableFreeSpace)
 
             ' In auto-check mode the failed row is dropped entirely and the next check starts at
             ' once.
-            If Functions.BatchActive Then
+            If BatchActive Then
                 progressValues.Remove(item)
                 downloadUrls.Remove(item)
                 item.Remove()
@@ -131,18 +131,18 @@ Public NotInheritable Class DownloadStatusListView
             downloaders.Remove(downloader)
             item.Tag = Nothing
         Else
-            Functions.WriteLog("File #" & item.Text, Color.Green, False)
+            WriteLog("File #" & item.Text, Color.Green, False)
             item.SubItems(1).Text = "Finished"
             ' The final size is shown as current/total, for example 48 MB/48 MB.
-            item.SubItems(2).Text = Functions.FormatSize(e.State.CurrentBytes.ToString()) & "/" & Functions.FormatSize(e.State.TotalBytes.ToString()) & ""
+            item.SubItems(2).Text = FormatSize(e.State.CurrentBytes) & "/" & FormatSize(e.State.TotalBytes) & ""
             item.ImageKey = "Finished"
             item.Tag = Nothing
             progressValues.Remove(item)
             downloadUrls.Remove(item)
             downloaders.Remove(downloader)
             Dim driveInfoFreeSpace As IO.DriveInfo = New IO.DriveInfo(My.Forms.frmMain.txtSavePath.Text)
-            My.Forms.frmMain.StatusDiskSize.Text = "Free space: " & Functions.FormatSize(driveInfoFreeSpace.AvailableFreeSpace)
-            If Functions.BatchActive Then
+            My.Forms.frmMain.StatusDiskSize.Text = "Free space: " & FormatSize(driveInfoFreeSpace.AvailableFreeSpace)
+            If BatchActive Then
                 item.Remove()
                 My.Forms.frmMain.lvwBatch.NextCheck(My.Forms.frmMain)
                 Exit Sub
@@ -156,7 +156,7 @@ Public NotInheritable Class DownloadStatusListView
     Private Sub UpdateProgress(item As System.Windows.Forms.ListViewItem, State As DownloadState)
         ' In mode 0 the text is rewritten only when the percentage changes, for example several
         ' events all at 25% cause a single update. Other modes rewrite the text on every event.
-        If Functions.UpdateRealTime = 0 Then
+        If UpdateRealTime = 0 Then
 
             Dim lastProgress As String = progressValues(item)
 
@@ -166,9 +166,9 @@ Public NotInheritable Class DownloadStatusListView
                 Dim infoSubItem As ListViewItem.ListViewSubItem = item.SubItems(2)
                 ' Builds text such as "12 MB/48 MB, 25%".
                 Dim parts As String() = New String(5) {}
-                parts(0) = Functions.FormatSize(State.CurrentBytes.ToString())
+                parts(0) = FormatSize(State.CurrentBytes)
                 parts(1) = "/"
-                parts(2) = Functions.FormatSize(State.TotalBytes.ToString())
+                parts(2) = FormatSize(State.TotalBytes)
                 parts(3) = ", "
                 parts(4) = State.ProgressPercentage.ToString()
                 parts(5) = "%"
@@ -181,9 +181,9 @@ Public NotInheritable Class DownloadStatusListView
         item.SubItems(1).Text = "Downloading"
         Dim progressSubItem As ListViewItem.ListViewSubItem = item.SubItems(2)
         Dim textParts As String() = New String(5) {}
-        textParts(0) = Functions.FormatSize(State.CurrentBytes.ToString())
+        textParts(0) = FormatSize(State.CurrentBytes)
         textParts(1) = "/"
-        textParts(2) = Functions.FormatSize(State.TotalBytes.ToString())
+        textParts(2) = FormatSize(State.TotalBytes)
         textParts(3) = ", "
         textParts(4) = State.ProgressPercentage.ToString()
         textParts(5) = "%"

@@ -57,7 +57,7 @@ Public NotInheritable Class ListviewSuggestions
 
             ' Marks loading as in progress; it is cleared once every image is added, or when
             ' downloading or adding one fails.
-            modContentGrabber.IsLoadingRelated = True
+            IsLoadingRelated = True
 
             Me.m_ImageList.Images.Clear()
 
@@ -131,7 +131,7 @@ Public NotInheritable Class ListviewSuggestions
         intIndex2 = Me.m_KeysCollection.Count
 
         ' With no entry there is nothing to load.
-        If intIndex2 = 0 Then modContentGrabber.IsLoadingRelated = False
+        If intIndex2 = 0 Then IsLoadingRelated = False
 
         intIndex1 = intIndex
 
@@ -152,7 +152,7 @@ Public NotInheritable Class ListviewSuggestions
                     If My.Settings.ProxyRequiresLogin Then
 
                         ' The stored password is decrypted each time a request is set up.
-                        wcProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, modContentGrabber.AESDecrypt(My.Settings.ProxyPassword, PasswordKey))
+                        wcProxy.Credentials = New NetworkCredential(My.Settings.ProxyUsername, AESDecrypt(My.Settings.ProxyPassword, PasswordKey))
 
                     End If
 
@@ -167,7 +167,7 @@ Public NotInheritable Class ListviewSuggestions
 
             Catch ex As Exception
 
-                modContentGrabber.IsLoadingRelated = False
+                IsLoadingRelated = False
 
                 Dim dr As DialogResult = MessageBox.Show(ex.ToString)
 
@@ -208,9 +208,9 @@ Public NotInheritable Class ListviewSuggestions
 
         Catch ex As Exception
 
-            modContentGrabber.IsLoadingRelated = False
+            IsLoadingRelated = False
 
-            modContentGrabber.CustomMessageBox(": **2837**" & ex.ToString, AppName, False)
+            CustomMessageBox(": **2837**" & ex.ToString, AppName, False)
 
         End Try
 
@@ -232,14 +232,14 @@ Public NotInheritable Class ListviewSuggestions
 
             If Me.m_ImageList.Images.Count = Me.m_KeysCollection.Count Then
 
-                modContentGrabber.IsLoadingRelated = False
+                IsLoadingRelated = False
 
             End If
         Catch ex As Exception
 
-            modContentGrabber.IsLoadingRelated = False
+            IsLoadingRelated = False
 
-            modContentGrabber.CustomMessageBox(": **2888**" & ex.ToString, AppName, False)
+            CustomMessageBox(": **2888**" & ex.ToString, AppName, False)
 
         End Try
 
@@ -254,11 +254,11 @@ Public NotInheritable Class ListviewSuggestions
 
             Dim strBase As String = "http://i.ytimg.com/vi/"
 
-            Dim strResult As String = modContentGrabber.GetSplitString(strText, strBase, ImageParser, 0)
+            Dim strResult As String = GetSplitString(strText, strBase, ImageParser, 0)
 
             If strResult = String.Empty Then
 
-                modContentGrabber.CustomMessageBox(": **2926**: Unable to parse the image url..", AppName, False)
+                CustomMessageBox(": **2926**: Unable to parse the image url..", AppName, False)
 
                 Return String.Empty
 
@@ -282,11 +282,11 @@ Public NotInheritable Class ListviewSuggestions
             Dim strEndVideoQuery As String = "</span>"
 
             ' Takes the text inside the first left-to-right span and HTML-decodes it.
-            Dim strResult As String = modContentGrabber.HtmlDecode(modContentGrabber.GetSplitString(strText, strVideoQuery, strEndVideoQuery, 0))
+            Dim strResult As String = HtmlDecode(GetSplitString(strText, strVideoQuery, strEndVideoQuery, 0))
 
             If strResult = String.Empty Then
 
-                modContentGrabber.CustomMessageBox(": **2950**: Unable to parse the video query from the page title..", AppName, False)
+                CustomMessageBox(": **2950**: Unable to parse the video query from the page title..", AppName, False)
 
                 Return String.Empty
 
@@ -310,11 +310,11 @@ Public NotInheritable Class ListviewSuggestions
 
             Dim strEndVideoUrl As String = """"
 
-            Dim strResult As String = modContentGrabber.GetSplitString(strText, strVideoUrl, strEndVideoUrl, 0)
+            Dim strResult As String = GetSplitString(strText, strVideoUrl, strEndVideoUrl, 0)
 
             If strResult = String.Empty Then
 
-                modContentGrabber.CustomMessageBox(": **2974**: Unable to parse the video url from the page title..", AppName, False)
+                CustomMessageBox(": **2974**: Unable to parse the video url from the page title..", AppName, False)
 
                 Return String.Empty
 

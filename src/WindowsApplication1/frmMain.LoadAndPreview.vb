@@ -11,8 +11,8 @@ Partial Public NotInheritable Class frmMain
         With Me
             .lblTitle.Text = GetString(12084) & Application.ProductVersion & GetString(1580)
             .StatusVersion.Text = GetString(1561) & Application.ProductVersion & GetString(12127)
-            Common.WriteLog(GetString(12142) & Application.ProductVersion & GetString(1580), Color.Black, False)
-            Common.UpdateRealTime = My.Settings.UpdateRealTime
+            WriteLog(GetString(12142) & Application.ProductVersion & GetString(1580), Color.Black, False)
+            UpdateRealTime = My.Settings.UpdateRealTime
 
             .imgTabs.ColorDepth = _
                 System.Windows.Forms.ColorDepth.Depth32Bit
@@ -42,7 +42,7 @@ Partial Public NotInheritable Class frmMain
             ThumbnailImages.ImageSize = New Size(120, 90)
             .lvwHistory.SmallImageList = ThumbnailImages
 
-            Dim HistoryLoaded As Boolean = Common.LoadHistory()
+            Dim HistoryLoaded As Boolean = LoadHistory()
 
 
             ' Runs before FormSize and SavePath are read below, so those reads see the upgraded
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class frmMain
             If My.Settings.UpdateRequired = True Then
                 My.Settings.Upgrade()
                 My.Settings.UpdateRequired = False
-                Common.UpdateRealTime = My.Settings.UpdateRealTime
+                UpdateRealTime = My.Settings.UpdateRealTime
             End If
 
             ' Any failure here is ignored and the form keeps its designer size.
@@ -97,10 +97,10 @@ Partial Public NotInheritable Class frmMain
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub cmdPreview_Click(sender As Object, e As System.EventArgs)
-        Common.WriteLog(GetString(12320) & Common.CurrentVideo.Title, Color.Black, False)
+        WriteLog(GetString(12320) & CurrentVideo.Title, Color.Black, False)
         ' Loading into level 0 replaces whatever movie is playing. CurrentVideo must be set before
         ' this menu runs.
-        SF.LoadMovie(0, GetString(12339) & Common.CurrentVideo.VideoID)
+        SF.LoadMovie(0, GetString(12339) & CurrentVideo.VideoID)
         TabControl.SelectedTab = TPreview
         cmdRemove.Enabled = True
     End Sub
@@ -111,7 +111,7 @@ Partial Public NotInheritable Class frmMain
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub cmdRemove_Click(sender As Object, e As System.EventArgs)
-        Common.WriteLog(GetString(12390), Color.Black, False)
+        WriteLog(GetString(12390), Color.Black, False)
         cmdRemove.Enabled = False
         ' Stopping works by loading a different movie into level 0 over the preview.
         SF.LoadMovie(0, GetString(12423))

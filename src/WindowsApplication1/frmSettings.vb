@@ -48,7 +48,7 @@ Public NotInheritable Class frmSettings
         txtProxyUsername.Text = My.Settings.ProxyUsername
         ' The key argument must match the AESEncrypt call in cmdOK_Click, or the stored password
         ' will not decrypt.
-        txtProxyPassword.Text = Settings.AESDecrypt(My.Settings.ProxyPassword, PasswordKey)
+        txtProxyPassword.Text = AESDecrypt(My.Settings.ProxyPassword, PasswordKey)
 
     End Sub
 
@@ -125,7 +125,7 @@ Public NotInheritable Class frmSettings
         My.Settings.ProxyPort = txtProxyPort.Text
         My.Settings.ProxyRequiresLogin = chkProxyRequiresLogin.Checked
         My.Settings.ProxyUsername = txtProxyUsername.Text
-        My.Settings.ProxyPassword = Settings.AESEncrypt(txtProxyPassword.Text, PasswordKey)
+        My.Settings.ProxyPassword = AESEncrypt(txtProxyPassword.Text, PasswordKey)
         My.Settings.Save()
 
         Me.Close()
