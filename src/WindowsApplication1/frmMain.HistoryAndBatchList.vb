@@ -40,9 +40,9 @@ Partial Public Class frmMain
             'Set up the listview item
             Dim Lvi As ListViewItem = lvwHistory.Items.Insert(0, "", ThumbnailImages.Images.Count - 1)
             'Set the label
-            Dim titleItem As ListViewItem.ListViewSubItem = Lvi.SubItems.Add(CurrentVideo.Title)
+            Lvi.SubItems.Add(CurrentVideo.Title)
             'Set the date
-            Dim dateItem As ListViewItem.ListViewSubItem = Lvi.SubItems.Add(CStr(Now))
+            Lvi.SubItems.Add(CStr(Now))
             'Set the RetrieveUrl too
             Lvi.Tag = txtYouTube.Text
             Lvi.UseItemStyleForSubItems = True
@@ -72,12 +72,12 @@ Partial Public Class frmMain
 
     Private Sub lvwBatch_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
-        Dim sYouTubeID As String
-        sYouTubeID = txtYouTube.Text
+        Dim Url As String
+        Url = txtYouTube.Text
 
         ' The placeholder is shown only when no thumbnail is loaded and the URL does not start
         ' with My.Resources.resUrlPrefix.
-        If picVideo.Image Is Nothing And Not sYouTubeID.StartsWith(My.Resources.resUrlPrefix) Then
+        If picVideo.Image Is Nothing And Not Url.StartsWith(My.Resources.resUrlPrefix) Then
             Me.ShowPreview(My.Resources.NoPreview)
         End If
 
@@ -86,14 +86,14 @@ Partial Public Class frmMain
     Private Sub SettingsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim frmSet As New frmSettings
-        Dim OpenSettDialog As DialogResult = frmSet.ShowDialog
+        frmSet.ShowDialog()
 
     End Sub
 
     Private Sub ViewHistoryLogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Dim frmHist As New frmHistory
-        Dim openHistDialog As DialogResult = frmHist.ShowDialog()
+        frmHist.ShowDialog()
 
     End Sub
 
@@ -103,7 +103,7 @@ Partial Public Class frmMain
     Private Sub AboutYouTubeHDTransferToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim frmAb As New frmAbout
-        Dim OpenAboutDialog As DialogResult = frmAb.ShowDialog
+        frmAb.ShowDialog()
 
     End Sub
 
@@ -132,7 +132,7 @@ Partial Public Class frmMain
         openDialogFile.Filter = My.Resources.IMPORT_FILTER
 
         'Show the dialog box and load the file.
-        Dim openFileDialogResult As DialogResult = openDialogFile.ShowDialog()
+        openDialogFile.ShowDialog()
 
         If openDialogFile.FileName <> Nothing Then
 
@@ -149,7 +149,7 @@ Partial Public Class frmMain
                     'Only add valid links that are not in the list yet
                     If singleLine.Length >= 42 AndAlso singleLine.Substring(0, 31) = My.Resources.resUrlPrefix AndAlso Not lvwBatch.Items.ContainsKey(singleLine) Then
 
-                        Dim lvi As ListViewItem = lvwBatch.Items.Add(singleLine, singleLine, 0)
+                        lvwBatch.Items.Add(singleLine, singleLine, 0)
 
                         linksAdded += 1
 
@@ -186,14 +186,14 @@ Partial Public Class frmMain
             If Not lvwBatch.Items.ContainsKey(sLink) Then
 
                 txtBatch.Text = String.Empty
-                Dim lvi As ListViewItem = lvwBatch.Items.Add(sLink, sLink, 0)
+                lvwBatch.Items.Add(sLink, sLink, 0)
                 SaveDownloadList(lvwBatch)
 
             Else
 
                 'Notify the user
                 txtBatch.Text = String.Empty
-                Dim result As DialogResult = MessageBox.Show("This link is already in the download list.", "Error.", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                MessageBox.Show("This link is already in the download list.", "Error.", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 
             End If
 

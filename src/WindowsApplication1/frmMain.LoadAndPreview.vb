@@ -16,10 +16,7 @@ Partial Public NotInheritable Class frmMain
 
             .imgTabs.ColorDepth = _
                 System.Windows.Forms.ColorDepth.Depth32Bit
-            Dim _IconSize As Size
-            _IconSize.Height = 16
-            _IconSize.Width = 16
-            .imgTabs.ImageSize = _IconSize
+            .imgTabs.ImageSize = New Size(16, 16)
 
             .imgTabs.Images.Add(GetString(12205), My.Resources.TabYouTube)
             .imgTabs.Images.Add(GetString(12226), My.Resources.TabPreview)
@@ -42,7 +39,7 @@ Partial Public NotInheritable Class frmMain
             ThumbnailImages.ImageSize = New Size(120, 90)
             .lvwHistory.SmallImageList = ThumbnailImages
 
-            Dim HistoryLoaded As Boolean = LoadHistory()
+            LoadHistory()
 
 
             ' Runs before FormSize and SavePath are read below, so those reads see the upgraded
@@ -124,23 +121,22 @@ Partial Public NotInheritable Class frmMain
     ''' <remarks></remarks>
     Private Sub cmdClipboard_Click(sender As Object, e As System.EventArgs)
         Dim ClipboardData As IDataObject = Clipboard.GetDataObject
-        Dim _String As String
+        Dim ClipboardText As String
         With ClipboardData
             If .GetDataPresent(DataFormats.Text) Then
 
                 ' Trimming drops whitespace picked up when copying, which would otherwise fail the
                 ' prefix test.
-                _String = Trim(CStr(.GetData(DataFormats.Text)))
+                ClipboardText = Trim(CStr(.GetData(DataFormats.Text)))
                 ' Text of at least 42 characters keeps Substring(0, 31) in range. Shorter text,
                 ' non-text data and a wrong prefix all show the same warning.
-                If Len(_String) >= 42 Then
-                    If _String.Substring(0, 31) = GetString(2834) Then
+                If Len(ClipboardText) >= 42 Then
+                    If ClipboardText.Substring(0, 31) = GetString(2834) Then
 
-                        txtYouTube.Text = _String
+                        txtYouTube.Text = ClipboardText
                     Else
 
-                        Dim _MsgBox As DialogResult
-                        _MsgBox = MessageBox.Show( _
+                        MessageBox.Show( _
                             GetString(12426), _
                             GetString(12521), _
                             MessageBoxButtons.OK, _
@@ -148,8 +144,7 @@ Partial Public NotInheritable Class frmMain
 
                     End If
                 Else
-                    Dim _MsgBox As DialogResult
-                    _MsgBox = MessageBox.Show( _
+                    MessageBox.Show( _
                         GetString(12426), _
                         GetString(12521), _
                         MessageBoxButtons.OK, _
@@ -158,8 +153,7 @@ Partial Public NotInheritable Class frmMain
                 End If
             Else
 
-                Dim _MsgBox As DialogResult
-                _MsgBox = MessageBox.Show( _
+                MessageBox.Show( _
                     GetString(12426), _
                     GetString(12521), _
                     MessageBoxButtons.OK, _

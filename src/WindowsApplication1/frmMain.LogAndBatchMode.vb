@@ -74,20 +74,20 @@ Partial Public NotInheritable Class frmMain
                 fd.ShowDialog()
 
                 If fd.FileName = Nothing Then Exit Sub
-                Dim titles As List(Of String) = New List(Of String)
+                Dim errorLines As List(Of String) = New List(Of String)
 
                 For Each line As String In RTBLog.Lines
                     If line.Trim <> "" Then
                         RTBLog.SelectionStart = RTBLog.Find(line.Trim)
                         RTBLog.SelectionLength = line.Trim.Length
                         If RTBLog.SelectionColor = Color.Red Then
-                            titles.Add(line.Trim)
+                            errorLines.Add(line.Trim)
                         End If
                     End If
                 Next
 
                 ' Writes one error line per line. With no red lines the file is created empty.
-                File.WriteAllLines(fd.FileName, titles.ToArray)
+                File.WriteAllLines(fd.FileName, errorLines.ToArray)
         End Select
     End Sub
 
@@ -97,9 +97,8 @@ Partial Public NotInheritable Class frmMain
             MessageBox.Show("Can't auto login well. Sorry.", "Dev:", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        ' The server check runs only when no server name was typed. A failed check aborts.
+        ' The folder browser opens only when no save folder was typed; cancelling it aborts.
         If txtSavePath.Text = Nothing AndAlso Not OpenDirBrowser() Then Exit Sub
-        Dim duotutor As Boolean = DirExists(txtSavePath.Text)
 
         ' The button caption holds the login state, so these strings must match the captions set
         ' below exactly.

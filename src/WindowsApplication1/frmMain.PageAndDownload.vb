@@ -5,8 +5,6 @@ Namespace WindowsApplication1
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private TVShowList As WebClient
-
     Private Sub GetVideoPageCompleted(ByVal sender As Object, ByVal e As DownloadStringCompletedEventArgs)
         ' Detach first so this handler runs once per request; the next fetch must attach it again.
         RemoveHandler WebClient.DownloadStringCompleted, AddressOf GetVideoPageCompleted
@@ -26,12 +24,7 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        Dim FoundMatch As Boolean
-        Dim NameCount As Integer
         Dim PageSource As String = e.Result
-
-        NameCount = 0
-        FoundMatch = False
 
         WriteLog("", Color.Black, False)
 
@@ -94,13 +87,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub cmdDownload_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim NameCount As Integer
         Dim FileExt As String
         Dim FileName As String = ""
         Dim FileLink As String = ""
 
         FileExt = ""
-        NameCount = 0
 
         If txtSavePath.Text = Nothing Then
             If Not OpenDirBrowser() Then
@@ -180,11 +171,9 @@ Partial Public Class frmMain
 
         If Not My.Settings.NoExitBox Then
             If lvwDownloads.Items.Count <> 0 Then
-                Dim CloseMe As Integer = 0
-
                 ' Only the first matching item prompts, and one answer covers all downloads.
                 ' Answering No cancels the close and skips saving state.
-                For X As Integer = CloseMe To lvwDownloads.Items.Count - 1
+                For X As Integer = 0 To lvwDownloads.Items.Count - 1
                     Select Case lvwDownloads.Items(X).ImageKey
                         Case "Start"
                             If MessageBox.Show("Active downloads are present, do you wish to exit?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then

@@ -9,8 +9,8 @@ Partial Public Class frmMain
 #Region " Menu Items "
 
     Private Sub StartSearch()
-        Dim nResSearchSelected As Boolean
-        Dim nLastCheckedItem As Long
+        Dim IsNewPhrase As Boolean
+        Dim Index As Integer
         Dim strResults As String = Nothing
 
         ' Trim turns an all-space entry into "", and VB treats "" as equal to Nothing, so a blank
@@ -78,19 +78,19 @@ Partial Public Class frmMain
         ' the two restrictions.
         lvwSearch.DoSearch(My.Resources.resSearchUrl & Replace(strSearchPhrase, My.Resources.resSearchSeparator, My.Resources.resSearchJoiner) & strResults)
 
-        nResSearchSelected = True
+        IsNewPhrase = True
 
         ' The untrimmed Text is compared, so phrases that differ only in surrounding spaces become
         ' separate history entries.
-        For nLastCheckedItem = 0 To txtSearch.Items.Count - 1
-            If txtSearch.Text = txtSearch.Items.Item(CInt(nLastCheckedItem)) Then
-                nResSearchSelected = False
+        For Index = 0 To txtSearch.Items.Count - 1
+            If txtSearch.Text = txtSearch.Items.Item(Index) Then
+                IsNewPhrase = False
                 Exit For
             End If
-        Next nLastCheckedItem
+        Next Index
 
         ' A phrase is added to the history only when no existing item matched it.
-        If nResSearchSelected = True Then
+        If IsNewPhrase = True Then
             txtSearch.Items.Add(txtSearch.Text)
         End If
 
@@ -198,7 +198,7 @@ Partial Public Class frmMain
 #Region " Directory Browser "
 
     Private Sub cmdBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim blnSuccess As Boolean = OpenDirBrowser()
+        OpenDirBrowser()
     End Sub
 
     Private Function OpenDirBrowser() As Boolean
