@@ -50,8 +50,8 @@ Public NotInheritable Class DownloadStatusListView
 
     Public Sub AddDownload(url As String, destinationPath As String, videoname As String)
         Dim item As ListViewItem = Me.Items.Add(videoname, videoname, 0)
-        Dim statusSubItem As ListViewItem.ListViewSubItem = item.SubItems.Add("")
-        Dim infoSubItem As ListViewItem.ListViewSubItem = item.SubItems.Add("0 MB")
+        item.SubItems.Add("")
+        item.SubItems.Add("0 MB")
         item.ImageKey = "Start"
         ' All bookkeeping is registered before DownloadFileAsync starts, so progress or completion
         ' events always find the row in the dictionaries.

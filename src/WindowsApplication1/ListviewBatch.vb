@@ -6,7 +6,7 @@ Public NotInheritable Class ListviewBatch
     Inherits ListView
     Dim Images As New System.Windows.Forms.ImageList
     ''' <summary>
-    ''' Set as a side effect of GetfLink and read afterwards by Completed_Page4 when building the
+    ''' Set as a side effect of GetfLink and read afterwards by PageCompleted when building the
     ''' file name, so GetfLink must run first.
     ''' </summary>
     Dim Extension As String
@@ -15,14 +15,14 @@ Public NotInheritable Class ListviewBatch
         Me.SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
         Me.SetStyle(ControlStyles.AllPaintingInWmPaint, True)
         MyBase.View = System.Windows.Forms.View.Details
-        Dim URLLIST As ColumnHeader = Me.Columns.Add(My.Resources.ColHeaderStatusText, 627)
+        Me.Columns.Add(My.Resources.ColHeaderStatusText, 627)
         Me.FullRowSelect = True
         Images.ColorDepth = ColorDepth.Depth32Bit
         Images.ImageSize = New System.Drawing.Size(16, 16)
         Images.Images.Add("BatchIdle", My.Resources._BatchIdle)
         Images.Images.Add("BatchAdd", My.Resources._BatchAdd)
         Me.SmallImageList = Images
-        AddHandler Me.MouseClick, AddressOf ListView2_MouseClick
+        AddHandler Me.MouseClick, AddressOf ListviewBatch_MouseClick
     End Sub
     Sub NextCheck(ByVal frm As frmMain)
         If BatchActive = False Then Exit Sub
@@ -30,12 +30,12 @@ Public NotInheritable Class ListviewBatch
         ' NextCheck is called again.
         If Frm.lvwDownloads.Items.Count > 14 Then Exit Sub
         If Me.Items.Count >= 1 Then
-            ' Marks the head item as the one being fetched. Completed_Page4 always works on item
+            ' Marks the head item as the one being fetched. PageCompleted always works on item
             ' 0.
             Me.Items.Item(0).ImageKey = "BatchAdd"
             WriteLog("Fetching page: " & Me.Items.Item(0).Text, Color.Green, False)
             Dim WC As New WebClient()
-            AddHandler WC.DownloadStringCompleted, AddressOf Me.Completed_Page4
+            AddHandler WC.DownloadStringCompleted, AddressOf Me.PageCompleted
             If My.Settings.EnableProxy = True Then
                 Dim WProxy As New WebProxy(My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort)
                 If My.Settings.ProxyRequiresLogin = True Then
@@ -48,10 +48,10 @@ Public NotInheritable Class ListviewBatch
             WC.DownloadStringAsync(New Uri(Me.Items.Item(0).Text))
         End If
     End Sub
-    Private Sub Completed_Page4(ByVal sender As Object, ByVal e As DownloadStringCompletedEventArgs)
-        Dim ConVertEventName As String = ""
-        Dim Name As String = ""
-        Dim fLink2 As String = ""
+    Private Sub PageCompleted(ByVal sender As Object, ByVal e As DownloadStringCompletedEventArgs)
+        Dim FileName As String = ""
+        Dim Title As String = ""
+        Dim DownloadLink As String = ""
         Dim Result As String
         Dim FLink As String = ""
         If e.Error IsNot Nothing Then
@@ -61,25 +61,24 @@ Public NotInheritable Class ListviewBatch
         WriteLog("Reading download page...", Color.Green, False)
         Result = e.Result
         WriteLog("Download Page Results: ", Color.Green, False)
-        Dim Exact As Boolean = True
         ' Select Case True idiom: the first checked radio button in this order wins. If none is
-        ' checked, fLink2 stays empty and the item is skipped.
-        Select Case Exact
+        ' checked, DownloadLink stays empty and the item is skipped.
+        Select Case True
             Case frmMain.BatchOpt1.Checked
-                fLink2 = GetfLink(Result, 0)
+                DownloadLink = GetfLink(Result, 0)
             Case frmMain.BatchOpt2.Checked
-                fLink2 = GetfLink(Result, 1)
+                DownloadLink = GetfLink(Result, 1)
             Case frmMain.BatchOpt3.Checked
-                fLink2 = GetfLink(Result, 2)
+                DownloadLink = GetfLink(Result, 2)
             Case frmMain.BatchOpt4.Checked
-                fLink2 = GetfLink(Result, 3)
+                DownloadLink = GetfLink(Result, 3)
             Case frmMain.BatchOpt5.Checked
-                fLink2 = GetfLink(Result, 4)
+                DownloadLink = GetfLink(Result, 4)
             Case frmMain.BatchOpt6.Checked
-                fLink2 = GetfLink(Result, 5)
+                DownloadLink = GetfLink(Result, 5)
         End Select
         ' Anything of 10 characters or fewer, including the empty string, counts as no link.
-        If fLink2.Length <= 10 Then
+        If DownloadLink.Length <= 10 Then
             If Me.Items.Count > 0 Then WriteLog(My.Resources.CouldNotRetrieve & Me.Items.Item(0).Text & "]", Color.Red, False)
             GoTo NextItem
         End If
@@ -89,8 +88,8 @@ Public NotInheritable Class ListviewBatch
         ' check.
         If Trim(FLink) <> Nothing Then
             WriteLog(My.Resources.FoundVideoNAME, Color.Green, False)
-            Name = GetName2(Result)
-            If Trim(Name) <> Nothing Then
+            Title = GetTitle(Result)
+            If Trim(Title) <> Nothing Then
                 WriteLog(My.Resources.FoundNAME2, Color.Green, False)
                 GoTo GoodEnough
             Else
@@ -104,20 +103,20 @@ GoodEnough:
         'LETS DOWNLOAD THIS FILE
         Select Case My.Settings.FileName
             Case 0
-                ConVertEventName = FLink
+                FileName = FLink
             Case 1
-                ConVertEventName = Name
+                FileName = Title
             Case 2
-                ConVertEventName = Name & " - " & FLink
+                FileName = Title & " - " & FLink
         End Select
         ' The folder text is concatenated directly, so it must already end with a path separator.
-        If File.Exists(frmMain.txtSavePath.Text & ConVertEventName & Extension) Then
-            WriteLog(My.Resources.VideoPreviouslyConverted & ConVertEventName & Extension & My.Resources.VideoPreviouslyConverted2, Color.Orange, False)
-        ElseIf frmMain.lvwDownloads.Items.ContainsKey(ConVertEventName & Extension) Then
-            WriteLog(My.Resources.FileIsDownload & ConVertEventName & Extension & My.Resources.VideoPreviouslyConverted2, Color.Orange, False)
+        If File.Exists(frmMain.txtSavePath.Text & FileName & Extension) Then
+            WriteLog(My.Resources.VideoPreviouslyConverted & FileName & Extension & My.Resources.VideoPreviouslyConverted2, Color.Orange, False)
+        ElseIf frmMain.lvwDownloads.Items.ContainsKey(FileName & Extension) Then
+            WriteLog(My.Resources.FileIsDownload & FileName & Extension & My.Resources.VideoPreviouslyConverted2, Color.Orange, False)
         Else
-            WriteLog("Adding download: " & ConVertEventName & Extension, Color.Green, False)
-            frmMain.lvwDownloads.AddDownload(fLink2, frmMain.txtSavePath.Text & ConVertEventName & Extension, ConVertEventName & Extension)
+            WriteLog("Adding download: " & FileName & Extension, Color.Green, False)
+            frmMain.lvwDownloads.AddDownload(DownloadLink, frmMain.txtSavePath.Text & FileName & Extension, FileName & Extension)
         End If
 ' The head item is removed whether it was added, skipped or failed.
 NextItem:
@@ -134,7 +133,7 @@ NextItem:
             NextCheck(frmMain)
         End If
     End Sub
-    Private Function GetName2(ByVal WebPage As String) As String
+    Private Function GetTitle(ByVal WebPage As String) As String
         Try
             ' Title text up to the next tag, cleaned for use as a file name. Any exception gives
             ' an empty name.
@@ -163,7 +162,7 @@ NextItem:
     End Function
     Private Function GetfLink(ByVal Webpage As String, ByVal Who As Integer) As String
         Dim Link(5) As String ' (6)
-        Dim Wording As Boolean
+        Dim LinkFound As Boolean
         Dim Flink As String
         Dim i As Integer
         Dim Pos As String
@@ -174,7 +173,7 @@ NextItem:
         Href = GetSplitString(Webpage, "<FORM TARGET=", "<PARAM NAME=", 0) 'transferring the main form to a variable to work with
         Href = DecodeUrl(Href)
         If Href <> Nothing Then SplitString = Split(Href, "<BR>") ' SPLIT ALL THE ROWS
-        Wording = False
+        LinkFound = False
         ' Fewer than two rows is treated as no links.
         If SplitString Is Nothing OrElse SplitString.Length <= 1 Then GoTo NoMoreLinks
         ' A row without "|", such as the empty one after a trailing break, is passed over; any
@@ -187,26 +186,26 @@ NextItem:
             Select Case Quality
                 Case "240"
                     Link(0) = My.Resources.ClickConvertCaption & VideoId
-                    Wording = True
+                    LinkFound = True
                 Case "360"
                     Link(1) = My.Resources.ClickConvertCaption & VideoId
-                    Wording = True
+                    LinkFound = True
                 Case "720"
                     Link(2) = My.Resources.ClickConvertCaption & VideoId
-                    Wording = True
+                    LinkFound = True
                 Case "4"
                     Link(3) = My.Resources.ClickConvertCaption & VideoId
-                    Wording = True
+                    LinkFound = True
                 Case "3"
                     Link(4) = My.Resources.ClickConvertCaption & VideoId
-                    Wording = True
+                    LinkFound = True
                 Case "128" 'MUST BE LAST AUDIO ONLY ITEM
                     Link(5) = My.Resources.ClickConvertCaption & VideoId
-                    Wording = True
+                    LinkFound = True
             End Select
         Next
 NoMoreLinks: ' When nothing found above.
-        If Wording = False Then
+        If LinkFound = False Then
             Flink = Nothing
         Else
             ' Falls back from the chosen quality to lower indexes. For example, if 720p is chosen
@@ -235,7 +234,7 @@ NoMoreLinks: ' When nothing found above.
         End If
         Return String.Empty
     End Function
-    Private Sub ListView2_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListviewBatch_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         ' The context menu opens only for non-left clicks over an item.
         If e.Button = Windows.Forms.MouseButtons.Left Then Exit Sub
         Dim P1 As Point = PointToClient(Control.MousePosition)

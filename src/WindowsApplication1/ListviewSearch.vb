@@ -11,7 +11,7 @@ Namespace WindowsApplication1
         Dim imageListLarge As ImageList
         Dim colComments As Collection
         Dim colLinks As Collection
-        Dim colTitle As Collection
+        Dim colThumbnails As Collection
         Dim bFirstPage As Boolean
         Dim iCount As Integer
 
@@ -24,7 +24,7 @@ Namespace WindowsApplication1
             ' Set the values in our collections to append new values
             colComments = New Microsoft.VisualBasic.Collection
             colLinks = New Microsoft.VisualBasic.Collection
-            colTitle = New Microsoft.VisualBasic.Collection
+            colThumbnails = New Microsoft.VisualBasic.Collection
 
             ' Set the listview modes
             Me.SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
@@ -57,7 +57,7 @@ Namespace WindowsApplication1
             ' Set up the collections
             colComments.Clear()
             colLinks.Clear()
-            colTitle.Clear()
+            colThumbnails.Clear()
 
             ' Temporary code until I allow for multiple pages
             bFirstPage = True
@@ -106,7 +106,7 @@ Namespace WindowsApplication1
             ' Set up the collections
             colComments.Clear()
             colLinks.Clear()
-            colTitle.Clear()
+            colThumbnails.Clear()
 
             ' Temporary code until I allow for multiple pages
             bFirstPage = False
@@ -145,7 +145,7 @@ Namespace WindowsApplication1
                 ' last one the other page's results are shown.
                 WriteLog("No internet connection available!" & e.Error.Message.ToString(), Color.Red, False)
                 bFirstPage = Not bFirstPage
-                If bFirstPage = True And colTitle.Count > 0 Then DownloadThumbnails()
+                If bFirstPage = True And colThumbnails.Count > 0 Then DownloadThumbnails()
                 Exit Sub
             End If
 
@@ -191,7 +191,7 @@ Namespace WindowsApplication1
                     iCount = iCount + 1
 
                     colComments.Add(GetViews(strSearch), "" & iCount.ToString())
-                    colTitle.Add(GetTitle(strSearch), "" & iCount.ToString())
+                    colThumbnails.Add(GetThumbnailUrl(strSearch), "" & iCount.ToString())
                     colLinks.Add(GetURL(strSearch), "" & iCount.ToString())
 
                 Loop
@@ -199,7 +199,7 @@ Namespace WindowsApplication1
             Catch ex As Exception
 
                 ' An exception stops parsing this page only; the toggle below still runs.
-                Dim result As DialogResult = MessageBox.Show(ex.Message)
+                MessageBox.Show(ex.Message)
 
             End Try
 
@@ -216,9 +216,9 @@ Namespace WindowsApplication1
             ' Has the search returned no results
             If bFirstPage = True Then
                 ' On the final reply this count covers every page parsed since the last reset.
-                If colTitle.Count = 0 Then
+                If colThumbnails.Count = 0 Then
                     WriteLog("", Color.Orange, False)
-                    Dim result As DialogResult = MessageBox.Show("Search did not return any results.", "Filtering Response", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show("Search did not return any results.", "Filtering Response", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
                     ' Begin downloading the thumbnails
@@ -235,7 +235,7 @@ Namespace WindowsApplication1
 
             ' Keys were added as "1" to "n" in order, so position X and key X name the same entry
             ' here.
-            For X = 1 To colTitle.Count
+            For X = 1 To colThumbnails.Count
 
                 Try
 
@@ -245,11 +245,11 @@ Namespace WindowsApplication1
 
                     ' The key travels as UserState so the completion handler can find this entry's
                     ' description and link.
-                    client2.DownloadDataAsync(New Uri(CStr(colTitle(X))), "" & X.ToString())
+                    client2.DownloadDataAsync(New Uri(CStr(colThumbnails(X))), "" & X.ToString())
 
                 Catch ex As Exception
 
-                    Dim result As DialogResult = MessageBox.Show(ex.Message)
+                    MessageBox.Show(ex.Message)
 
                 End Try
 
@@ -285,7 +285,7 @@ Namespace WindowsApplication1
 
                 ' Reading e.Result on a failed download throws, so that entry is dropped and no
                 ' list item is added for it.
-                colTitle.Remove(CStr(e.UserState))
+                colThumbnails.Remove(CStr(e.UserState))
 
             End Try
 
@@ -311,7 +311,7 @@ Namespace WindowsApplication1
 
             Catch ex As Exception
 
-                Dim result As DialogResult = MessageBox.Show(ex.Message)
+                MessageBox.Show(ex.Message)
                 Exit Sub
 
             End Try
@@ -365,7 +365,7 @@ Namespace WindowsApplication1
 
         End Function
 
-        Private Function GetTitle(ByVal strText As String) As String
+        Private Function GetThumbnailUrl(ByVal strText As String) As String
             Dim strReturn As String
             Dim strContent As String = "<img src="""
             Dim strContentEnd As String = """>"

@@ -4,14 +4,14 @@ Namespace WindowsApplication1
 ''' tab, link.
 ''' </summary>
 Public NotInheritable Class frmHistory
-    Private BackupHisto As Boolean
-    Private ElementPopupMenu1 As ListViewItem
+    Private HistoryChanged As Boolean
+    Private ClickedItem As ListViewItem
 
     Private Sub frmHistory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Fields() As String
         Dim Counter As Integer = 0
 
-        BackupHisto = False
+        HistoryChanged = False
         Application.DoEvents()
 
         If Not My.Settings.SaveHistoryText Then
@@ -90,9 +90,9 @@ Public NotInheritable Class frmHistory
         If Not IsNothing(where) Then
             ' Stored here because LoadVideo reads the link from the item under the pointer, not
             ' from the selection.
-            ElementPopupMenu1 = Me.TextHistory.GetItemAt(where.X, where.Y)
-            If ElementPopupMenu1 IsNot Nothing Then
-                ' The menu opens only over an item, so ElementPopupMenu1 is set whenever LoadVideo
+            ClickedItem = Me.TextHistory.GetItemAt(where.X, where.Y)
+            If ClickedItem IsNot Nothing Then
+                ' The menu opens only over an item, so ClickedItem is set whenever LoadVideo
                 ' can be clicked.
                 MenuHistory.Show(TextHistory, New Point(e.X, e.Y))
             End If
@@ -105,7 +105,7 @@ Public NotInheritable Class frmHistory
         Dim StreamWriter1 As System.IO.StreamWriter = Nothing
 
         ' The file is only rewritten after a removal; otherwise it is left exactly as loaded.
-        If BackupHisto = False Then Exit Sub
+        If HistoryChanged = False Then Exit Sub
 
         Try
             StreamWriter1 = IO.File.CreateText(AppDataFolder & "\history.txt")
@@ -143,14 +143,14 @@ Public NotInheritable Class frmHistory
             i = i - 1
         Loop
 
-        BackupHisto = True
+        HistoryChanged = True
         ToolStripStatusLabel.Text = "Elementos actuales: " & TextHistory.Items.Count
 
     End Sub
 
     Private Sub RemoveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveAll.Click
         If MessageBox.Show("Â¿Deseas borrar todo el historial?", "Borrado de historial", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            BackupHisto = True
+            HistoryChanged = True
             TextHistory.Items.Clear()
             ToolStripStatusLabel.Text = "Elementos actuales: " & TextHistory.Items.Count
         End If
@@ -158,7 +158,7 @@ Public NotInheritable Class frmHistory
 
     Private Sub LoadVideo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadVideo.Click
         Dim str As String
-        str = ElementPopupMenu1.SubItems(2).Text
+        str = ClickedItem.SubItems(2).Text
         ' The prefix is 31 characters, so the link must carry at least 11 more; shorter or other
         ' links are ignored.
         If str.Length >= 42 Then

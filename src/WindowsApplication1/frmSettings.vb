@@ -178,7 +178,7 @@ Public NotInheritable Class frmSettings
     End Sub
 
     Private Sub txtProxyPort_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtProxyPort.KeyPress
-        Dim KeyAscii As String = "0123456789"
+        Dim Digits As String = "0123456789"
 
         ' Chr(22) is the character Ctrl+V produces, so blocking it stops pasted text from skipping
         ' the digit check.
@@ -187,7 +187,7 @@ Public NotInheritable Class frmSettings
         End If
 
         ' Only digits and Backspace get through; every other key, including Ctrl+C, is swallowed.
-        If KeyAscii.IndexOf(e.KeyChar) = -1 And Not e.KeyChar = ControlChars.Back Then
+        If Digits.IndexOf(e.KeyChar) = -1 And Not e.KeyChar = ControlChars.Back Then
             e.Handled = True
         End If
 

@@ -50,11 +50,11 @@ Public NotInheritable Class modWinInet
         If My.Settings.EnableProxy Then
             ' Access type 3 is INTERNET_OPEN_TYPE_PROXY, with the proxy given as "address:port";
             ' "<local>" sends local host names around the proxy.
-            Me.hInet = InternetOpen("TEST", 3, (My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort), "<local>", 0)
+            Me.hInet = InternetOpen("TEST", INTERNET_OPEN_TYPE_PROXY, (My.Settings.ProxyAddress & ":" & My.Settings.ProxyPort), "<local>", 0)
         Else
             ' Access type 1 is INTERNET_OPEN_TYPE_DIRECT, which takes no proxy name or bypass
             ' list.
-            Me.hInet = InternetOpen("TEST", 1, Nothing, Nothing, 0)
+            Me.hInet = InternetOpen("TEST", INTERNET_OPEN_TYPE_DIRECT, Nothing, Nothing, 0)
         End If
     End Sub
 
@@ -89,7 +89,7 @@ Public NotInheritable Class modWinInet
             bw.Write(sBuffer, 0, lNumberOfBytesRead)
             If Not (lRetVal And lNumberOfBytesRead > 0) Then Exit While
         End While
-        Dim lResult As Integer = InternetCloseHandle(hURL)
+        InternetCloseHandle(hURL)
         sData = ms.ToArray
         bw.Close()
         ms.Close()
@@ -108,7 +108,7 @@ Public NotInheritable Class modWinInet
         ' Further Dispose calls return at once, so the session handle is closed only once.
         If Me.disposedValue Then Exit Sub
         '************ Disconnects from the Internet connection
-        Dim lResult As Integer = InternetCloseHandle(Me.hInet.ToInt32())
+        InternetCloseHandle(Me.hInet.ToInt32())
         Me.disposedValue = True
     End Sub
 End Class
