@@ -20,7 +20,7 @@ Public NotInheritable Class ListViewYouTube
     ''' Per row, the last progress percentage already shown, as text. It is seeded with "0", and
     ''' UpdateState compares against it to skip redundant updates.
     ''' </summary>
-    Private item_videoName As New Dictionary(Of ListViewItem, String)()
+    Private lastPercentShown As New Dictionary(Of ListViewItem, String)()
     ''' <summary>
     ''' Per row, the source URL. ResumeDownload reads it, so a row whose entry was removed can no
     ''' longer be retried.
@@ -185,7 +185,7 @@ Public NotInheritable Class ListViewYouTube
         li.SubItems(2).Tag = lvi
 
         ' The "0" seed gives UpdateState a prior percentage to compare against.
-        Me.item_videoName.Add(li, "0")
+        Me.lastPercentShown.Add(li, "0")
         Me.item_fileURL.Add(li, url)
 
         ' start the downloader
@@ -283,7 +283,7 @@ Public NotInheritable Class ListViewYouTube
             ' item. The Return skips the RemoveCompleted check.
             If AppState.BatchActive Then
 
-                Dim success2 As Boolean = Me.item_videoName.Remove(li)
+                Dim success2 As Boolean = Me.lastPercentShown.Remove(li)
                 Dim success3 As Boolean = Me.item_fileURL.Remove(li)
 
                 li.Remove()
@@ -294,7 +294,7 @@ Public NotInheritable Class ListViewYouTube
 
             If AppState.Options.RemoveCompleted Then
 
-                Dim success2 As Boolean = Me.item_videoName.Remove(li)
+                Dim success2 As Boolean = Me.lastPercentShown.Remove(li)
                 Dim success3 As Boolean = Me.item_fileURL.Remove(li)
 
                 li.Remove()
@@ -312,7 +312,7 @@ Public NotInheritable Class ListViewYouTube
             ' Retry.
             If li.Tag Is Nothing Then
                 ' remove from dictionaries
-                Dim success2 As Boolean = Me.item_videoName.Remove(li)
+                Dim success2 As Boolean = Me.lastPercentShown.Remove(li)
                 Dim success3 As Boolean = Me.item_fileURL.Remove(li)
                 Dim success1 As Boolean = Me.downloader.Remove(fd)
 
@@ -340,7 +340,7 @@ Public NotInheritable Class ListViewYouTube
             li.Tag = Nothing
 
             ' Completed rows lose their URL entry, which is why Retry accepts only states 1 and 3.
-            Dim success2 As Boolean = Me.item_videoName.Remove(li)
+            Dim success2 As Boolean = Me.lastPercentShown.Remove(li)
             Dim success3 As Boolean = Me.item_fileURL.Remove(li)
             Dim success1 As Boolean = Me.downloader.Remove(fd)
 
@@ -362,7 +362,7 @@ Public NotInheritable Class ListViewYouTube
 
         ' Mode 0 updates only when the percentage text changes. Other modes update on every event.
         If AppState.Options.DownloadMode = 0 Then
-            Dim lastPercent As String = Me.item_videoName(e)
+            Dim lastPercent As String = Me.lastPercentShown(e)
 
             If lastPercent <> state.ProgressPercentage.ToString() Then
 
@@ -371,7 +371,7 @@ Public NotInheritable Class ListViewYouTube
                 lvi.DateModified = AppState.FormatBytes(state.TotalBytes.ToString())
                 lvi.Length = state.ProgressPercentage.ToString()
                 e.SubItems(2).Text = ""
-                Me.item_videoName.Item(e) = state.ProgressPercentage.ToString()
+                Me.lastPercentShown.Item(e) = state.ProgressPercentage.ToString()
             End If
 
         Else
@@ -382,7 +382,7 @@ Public NotInheritable Class ListViewYouTube
             lvi.Length = state.ProgressPercentage.ToString()
             e.SubItems(2).Text = ""
 
-            Me.item_videoName.Item(e) = state.ProgressPercentage.ToString()
+            Me.lastPercentShown.Item(e) = state.ProgressPercentage.ToString()
 
         End If
 
@@ -507,7 +507,7 @@ Public NotInheritable Class ListViewYouTube
 
                     Case 1, 2, 3
 
-                        Dim success2 As Boolean = Me.item_videoName.Remove(Me.Items(i))
+                        Dim success2 As Boolean = Me.lastPercentShown.Remove(Me.Items(i))
                         Dim success3 As Boolean = Me.item_fileURL.Remove(Me.Items(i))
                         Me.Items(i).Remove()
 
@@ -529,7 +529,7 @@ Public NotInheritable Class ListViewYouTube
 
             If lvi.TimeLeft = 2 Or lvi.TimeLeft = 3 Then
 
-                Dim success2 As Boolean = Me.item_videoName.Remove(Me.Items(i))
+                Dim success2 As Boolean = Me.lastPercentShown.Remove(Me.Items(i))
                 Dim success3 As Boolean = Me.item_fileURL.Remove(Me.Items(i))
                 Me.Items(i).Remove()
 

@@ -11,14 +11,14 @@ Namespace YouTubeHDTransfer
         ''' has been handled.
         ''' </summary>
         Private Li As ImageList = New ImageList
-        Private Hetstreng As String
-        Private hetbeeld As Image
+        Private fileExtension As String
+        Private thumbnail As Image
 
         Public Sub New()
             SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
             SetStyle(ControlStyles.AllPaintingInWmPaint, True)
             View = View.Details
-            Dim tekk As ColumnHeader = Columns.Add("", 629)
+            Columns.Add("", 629)
             FullRowSelect = True
             Li.ColorDepth = ColorDepth.Depth32Bit
             Li.ImageSize = New Size(16, 16)
@@ -58,7 +58,7 @@ Namespace YouTubeHDTransfer
         Private Sub Wc_DownloadStringCompleted(ByVal sender As Object, ByVal e As DownloadStringCompletedEventArgs)
             Dim strEntire As String = ""
             Dim strTitle As String = ""
-            Dim strUrl As String = ""
+            Dim fileName As String = ""
             Dim strReturn As String = ""
             Dim strCheck As String = ""
             ' On a failed request the item is dropped at Jump like any other, and the next one starts.
@@ -110,27 +110,27 @@ Namespace YouTubeHDTransfer
 
                 ' Synchronous download, so the handler waits for the thumbnail before naming the
                 ' file.
-                hetbeeld = Image.FromStream(New MemoryStream((New WebClient).DownloadData("http://img.youtube.com/vi/" & strCheck & "/default.jpg")))
+                thumbnail = Image.FromStream(New MemoryStream((New WebClient).DownloadData("http://img.youtube.com/vi/" & strCheck & "/default.jpg")))
 
                 Select Case Options.NamingMode
                     Case 0
-                        strUrl = strCheck
+                        fileName = strCheck
                     Case 1
-                        strUrl = strTitle
+                        fileName = strTitle
                     Case 2
-                        strUrl = strTitle & "--" & strCheck
+                        fileName = strTitle & "--" & strCheck
                 End Select
-                strUrl = ToFileName(strUrl)
+                fileName = ToFileName(fileName)
                 ' Checked against disk first, then against the keys of the download list, so a
                 ' name already present in either is never added again.
-                If FileExist(FormMain.TxtDownloadLocation.Text & strUrl & Hetstreng) = True Then
-                    WriteToStatusTimer("This file is already in your download folder : " & strUrl & Hetstreng & "", GetRef, False)
-                ElseIf FormMain.LvVideosDownloaded.Items.ContainsKey(strUrl & Hetstreng) = True Then
-                    WriteToStatusTimer("This file is already in your download list : " & strUrl & Hetstreng & "", GetRef, False)
+                If FileExist(FormMain.TxtDownloadLocation.Text & fileName & fileExtension) = True Then
+                    WriteToStatusTimer("This file is already in your download folder : " & fileName & fileExtension & "", GetRef, False)
+                ElseIf FormMain.LvVideosDownloaded.Items.ContainsKey(fileName & fileExtension) = True Then
+                    WriteToStatusTimer("This file is already in your download list : " & fileName & fileExtension & "", GetRef, False)
                 Else
-                    WriteToStatusTimer("Adding '" & strUrl & Hetstreng, My.Resources.ImageStatusbar, False)
+                    WriteToStatusTimer("Adding '" & fileName & fileExtension, My.Resources.ImageStatusbar, False)
 
-                    AddNewDown(FormMain.LvVideosDownloaded, strReturn, FormMain.TxtDownloadLocation.Text & strUrl & Hetstreng, strUrl & Hetstreng, hetbeeld, 0)
+                    AddNewDown(FormMain.LvVideosDownloaded, strReturn, FormMain.TxtDownloadLocation.Text & fileName & fileExtension, fileName & fileExtension, thumbnail, 0)
                 End If
             End If
 ' Reached on every path. The item is dropped whether it was added, skipped as a duplicate, not

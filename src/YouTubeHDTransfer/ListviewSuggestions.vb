@@ -12,9 +12,9 @@ Namespace YouTubeHDTransfer
     Public NotInheritable Class ListviewSuggestions : Inherits ListView
         Private Li As ImageList = New ImageList
         Private Delegate Sub ThumbnailCallback(ByVal strKey As String, ByVal img As System.Drawing.Image)
-        Private thumbcol As Collection = New Collection
-        Private videotitlecol As Collection = New Collection
-        Private relatedlinkcol As Collection = New Collection
+        Private titles As Collection = New Collection
+        Private watchLinks As Collection = New Collection
+        Private pictureUrls As Collection = New Collection
 
         Public Sub New()
             SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
@@ -30,7 +30,7 @@ Namespace YouTubeHDTransfer
             Const cstrLookFor2 As String = "<li class=" & ControlChars.Quote & "video-list-item related-list-item show-video-time"
             Dim strVideoTitle As String = ""
             Dim strNewVideo As String = ""
-            Dim strVideoUrl As String = ""
+            Dim pictureUrl As String = ""
             Dim strLink As String = ""
             Dim first As Integer = 0
             Dim last As Integer = 0
@@ -41,9 +41,9 @@ Namespace YouTubeHDTransfer
                 IsLoadingRelated = True
                 Li.Images.Clear()
                 Me.Items.Clear()
-                thumbcol.Clear()
-                videotitlecol.Clear()
-                relatedlinkcol.Clear()
+                titles.Clear()
+                watchLinks.Clear()
+                pictureUrls.Clear()
             Catch ex As Exception
             End Try
             Try
@@ -58,18 +58,17 @@ Namespace YouTubeHDTransfer
                     ' Segments that still contain "<li class=" are skipped.
                     If Not strVideoTitle.Contains("<li class=") Then
                         strNewVideo = GetTitleforBroadcaster(strVideoTitle)
-                        strVideoUrl = GetPictureforBroadcaster(strVideoTitle)
-                        strLink = GetVideoIdforBroadcaster(strVideoTitle)
+                        pictureUrl = GetPictureforBroadcaster(strVideoTitle)
+                        strLink = GetWatchLink(strVideoTitle)
                         ' An entry is kept only when all three values were found. total counts
                         ' kept entries only, so the keys stay contiguous, which SetAllThumbs
                         ' relies on when it builds "Entry" & i.
-                        If Not (strNewVideo = String.Empty) And Not (strVideoUrl = String.Empty) And Not (strLink = String.Empty) Then
+                        If Not (strNewVideo = String.Empty) And Not (pictureUrl = String.Empty) And Not (strLink = String.Empty) Then
                             total += 1
-                            ' thumbcol holds the title, relatedlinkcol the picture address and
-                            ' videotitlecol the watch link.
-                            thumbcol.Add(strNewVideo, "Entry" & total.ToString(), Nothing, Nothing)
-                            relatedlinkcol.Add(strVideoUrl, "Entry" & total.ToString(), Nothing, Nothing)
-                            videotitlecol.Add(strLink, "Entry" & total.ToString(), Nothing, Nothing)
+                            ' The three values are stored under the same key.
+                            titles.Add(strNewVideo, "Entry" & total.ToString(), Nothing, Nothing)
+                            pictureUrls.Add(pictureUrl, "Entry" & total.ToString(), Nothing, Nothing)
+                            watchLinks.Add(strLink, "Entry" & total.ToString(), Nothing, Nothing)
                         End If
                     End If
                 End While
@@ -81,9 +80,9 @@ Namespace YouTubeHDTransfer
         Private Sub SetAllThumbs()
             Dim first As Integer = 1
             ' With no entry there is nothing to load.
-            If relatedlinkcol.Count = 0 Then IsLoadingRelated = False
+            If pictureUrls.Count = 0 Then IsLoadingRelated = False
             ' Collection indices start at 1, matching the keys built in GrabRelated.
-            For i As Integer = first To relatedlinkcol.Count
+            For i As Integer = first To pictureUrls.Count
                 Try
                     Dim Wc As WebClient = New WebClient
                     AddHandler Wc.DownloadDataCompleted, AddressOf DownReady
@@ -94,12 +93,12 @@ Namespace YouTubeHDTransfer
                         End If
                         Wc.Proxy = alddres
                     End If
-                    Wc.DownloadDataAsync(New Uri(CStr(relatedlinkcol(i))), "Entry" & i.ToString())
+                    Wc.DownloadDataAsync(New Uri(CStr(pictureUrls(i))), "Entry" & i.ToString())
                 Catch ex As Exception
                     ' A failure to start one download is reported, and the loop carries on with
                     ' the rest.
                     IsLoadingRelated = False
-                    Dim dres As DialogResult = MessageBox.Show(ex.Message)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
         End Sub
@@ -140,10 +139,10 @@ Namespace YouTubeHDTransfer
                 Li.Images.Add(strKey, img)
                 ' The index is the image just added, so items appear in completion order rather
                 ' than page order. Tag holds the watch link.
-                Dim objItem As ListViewItem = Items.Add(CStr(thumbcol(strKey)), Li.Images.Count - 1)
-                objItem.Tag = videotitlecol(strKey)
+                Dim objItem As ListViewItem = Items.Add(CStr(titles(strKey)), Li.Images.Count - 1)
+                objItem.Tag = watchLinks(strKey)
                 ' A count equal to the number of entries means every thumbnail has arrived.
-                If Li.Images.Count = relatedlinkcol.Count Then
+                If Li.Images.Count = pictureUrls.Count Then
                     IsLoadingRelated = False
                 End If
             Catch ex As Exception
@@ -196,7 +195,7 @@ Namespace YouTubeHDTransfer
             End Try
             Return strReturn
         End Function
-        Private Function GetVideoIdforBroadcaster(ByVal msend As String) As String
+        Private Function GetWatchLink(ByVal msend As String) As String
             Dim strReturn As String
             Dim test As String
             Try
