@@ -73,7 +73,7 @@ Public NotInheritable Class ListviewSuggestions
 
         Catch ex As Exception
 
-            Dim dr As DialogResult = MessageBox.Show(ex.ToString)
+            MessageBox.Show(ex.ToString)
 
         End Try
 
@@ -108,7 +108,7 @@ Public NotInheritable Class ListviewSuggestions
 
         Catch ex As Exception
 
-            Dim dr As DialogResult = MessageBox.Show(ex.ToString)
+            MessageBox.Show(ex.ToString)
 
         End Try
 
@@ -169,7 +169,7 @@ Public NotInheritable Class ListviewSuggestions
 
                 IsLoadingRelated = False
 
-                Dim dr As DialogResult = MessageBox.Show(ex.ToString)
+                MessageBox.Show(ex.ToString)
 
             End Try
 

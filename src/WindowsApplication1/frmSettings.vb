@@ -65,7 +65,7 @@ Public NotInheritable Class frmSettings
             proxyTemp = proxyTemp.Trim()
 
             If Len(proxyTemp) = 0 Then
-                Dim msgRes As DialogResult = MessageBox.Show("Proxy address is required.", _
+                MessageBox.Show("Proxy address is required.", _
                 "YouTube HD Transfer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -74,7 +74,7 @@ Public NotInheritable Class frmSettings
             proxyTemp = proxyTemp.Trim()
 
             If Len(proxyTemp) = 0 Then
-                Dim msgRes As DialogResult = MessageBox.Show("Proxy port is required.", _
+                MessageBox.Show("Proxy port is required.", _
                 "YouTube HD Transfer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -85,7 +85,7 @@ Public NotInheritable Class frmSettings
                 proxyTemp = proxyTemp.Trim()
 
                 If Len(proxyTemp) = 0 Then
-                    Dim msgRes As DialogResult = MessageBox.Show("Proxy username is required.", _
+                    MessageBox.Show("Proxy username is required.", _
                     "YouTube HD Transfer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
@@ -94,7 +94,7 @@ Public NotInheritable Class frmSettings
                 proxyTemp = proxyTemp.Trim()
 
                 If Len(proxyTemp) = 0 Then
-                    Dim msgRes As DialogResult = MessageBox.Show("Proxy password is required.", _
+                    MessageBox.Show("Proxy password is required.", _
                     "YouTube HD Transfer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
@@ -220,7 +220,7 @@ Public NotInheritable Class frmSettings
             End If
             If Not CInt(txtProxyPort.Text) <= 65535 Then
                 txtProxyPort.Text = Nothing
-                Dim msgRes As DialogResult = MessageBox.Show("System does not support a port number greater than 65535.", _
+                MessageBox.Show("System does not support a port number greater than 65535.", _
                       "YouTube HD Transfer", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End If
