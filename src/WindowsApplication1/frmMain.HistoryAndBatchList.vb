@@ -30,7 +30,7 @@ Partial Public Class frmMain
 
             'No dup found
             ShowNotification(My.Resources.DL_COMPLETE_NODUP, My.Resources.NotificationImage, False)
-            ' The thumbnail is added to ThumbnailList before the item is inserted, because the
+            ' The thumbnail is added to ThumbnailImages before the item is inserted, because the
             ' item uses the last image index, Count - 1.
             AddHistoryEntry(CurrentVideo.Title, CStr(Now), txtYouTube.Text, picVideo.Image)
 
