@@ -51,7 +51,14 @@ Public Class LogMenuAndTrayTests
         Dim Site As SiteStub.Server = SiteStub.Server.Start(0)
         Ui.Run(Sub()
                    Dim Main As frmMain = Program.Start(Site)
-                   Dim Seen As List(Of String) = Ui.AnswerDialogs(DialogResult.OK)
+                   ' The 404 box is answered here; the save dialog is left to AnswerSaveAs alone, as a
+                   ' second answer could close it before its file name is typed.
+                   Dim Seen As New List(Of String)
+                   Ui.OnDialog(Sub(Dialog)
+                                   If Dialog.Controls.OfType(Of ComboBox)().Any() Then Exit Sub
+                                   Seen.Add(Ui.DialogText(Dialog))
+                                   Dialog.DialogResult = DialogResult.OK
+                               End Sub)
                    Main.txtYouTube.Text = "http://www.youtube.com/watch?v=noSuchVid01"
                    Assert.True(Ui.WaitFor(Function() Seen.Count = 1))
                    Main.TabControl.SelectedTab = Main.TLog
