@@ -98,7 +98,11 @@ Public Class LogMenuAndTrayTests
                    Main.txtSavePath.Text = Folder
                    Main.cmdOpen.PerformClick()
                    Assert.True(Opened(3))
-                   Assert.Equal({"http://ytd.example", "http://ytd.example", Folder}, File.ReadAllLines(Record))
+                   ' Browse... stores the folder with a "\" at its end.
+                   Main.txtSavePath.Text = Path.Combine(Folder, "Videos") & "\"
+                   Main.cmdOpen.PerformClick()
+                   Assert.True(Opened(4))
+                   Assert.Equal({"http://ytd.example", "http://ytd.example", Folder, Path.Combine(Folder, "Videos") & "\"}, File.ReadAllLines(Record))
                    Main.Close()
                End Sub)
     End Sub

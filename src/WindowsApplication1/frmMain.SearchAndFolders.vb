@@ -253,7 +253,7 @@ Partial Public Class frmMain
     Private Sub cmdOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         ' The save folder is passed as the argument to the program named in resDirProcess.
-        Process.Start(My.Resources.resDirProcess, txtSavePath.Text)
+        Process.Start(My.Resources.resDirProcess, """" & txtSavePath.Text & If(txtSavePath.Text.EndsWith("\"), "\", "") & """")
 
     End Sub
 
